@@ -1,0 +1,11 @@
+Imports System.Drawing.Printing
+Imports System.ComponentModel
+
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+End Class
