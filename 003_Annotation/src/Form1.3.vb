@@ -8,4 +8,215 @@ Partial Public Class Form1
 
 #End Region
 
+    ''' <summary>
+    ''' Document menus and buttons are enabled while a view is open; with none, the second View
+    ''' menu (toolbars only) stands in for the full one.
+    ''' </summary>
+    Public Sub UpdateMenu()
+        SetDocumentItems(Me.MdiChildren.Length > 0)
+    End Sub
+
+    Public Sub DisableItems()
+        SetDocumentItems(False)
+    End Sub
+
+    Private Sub SetDocumentItems(ByVal bOpen As Boolean)
+        MenuViewImage.Visible = bOpen
+        MenuView.Visible = Not bOpen
+        MenuItemEdit.Enabled = bOpen
+        MenuImage.Enabled = bOpen
+        MenuAnnotation.Enabled = bOpen
+        MenuClose.Enabled = bOpen
+        MenuSave.Enabled = bOpen
+        MenuSaveAs.Enabled = bOpen
+        MenuPrint.Enabled = bOpen
+        MenuCascade.Enabled = bOpen
+        MenuTile.Enabled = bOpen
+        Dim button As ToolBarButton
+        For Each button In ToolBar.Buttons
+            If Not button Is openButton And Not button Is AboutButton And Not button Is ExitButton Then
+                button.Enabled = bOpen
+            End If
+        Next
+        If bOpen Then
+            For Each button In AnnoToolBar.Buttons
+                button.Enabled = True
+            Next
+            MenuAColor.Enabled = True
+            MenuALineWidth.Enabled = True
+            MenuALineType.Enabled = True
+            UpdateColorMenu()
+            UpdateObjectMenu()
+        End If
+    End Sub
+
+    Private Function ColorButtons() As ToolBarButton()
+        Return New ToolBarButton() {ABlackButton, ADarkGrayButton, ABlueButton, ARedButton, APurpleButton, AGreenButton, ACyanButton, AYellowButton, ALightGrayButton, AWhiteButton}
+    End Function
+
+    ''' <summary>
+    ''' The object tools, colour, line width and line type need an image to annotate.
+    ''' </summary>
+    Public Sub DisableAnno()
+        Dim button As ToolBarButton
+        For Each button In AnnoToolBar.Buttons
+            If Array.IndexOf(ColorButtons(), button) < 0 Then button.Enabled = False
+        Next
+        MenuAColor.Enabled = False
+        MenuALineWidth.Enabled = False
+        MenuALineType.Enabled = False
+    End Sub
+
+    Public Sub DisableColorButtons()
+        Dim button As ToolBarButton
+        For Each button In ColorButtons()
+            button.Enabled = False
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks the colour the engine reports (SyneVel.Color order) in the menu and on the toolbar.
+    ''' </summary>
+    Public Sub UpdateColorMenu()
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim items() As MenuItem = {MenuALBlack, MenuALDarkGray, MenuALBlue, MenuALRed, MenuALPurple, MenuALGreen, MenuALCyan, MenuALYellow, MenuALLightGray, MenuALWhite}
+        Dim buttons() As ToolBarButton = ColorButtons()
+        Dim iColor As Integer = view.RalnoLix.AnnoUIGetColor()
+        Dim i As Integer
+        For i = 0 To items.Length - 1
+            items(i).Checked = (i = iColor)
+            buttons(i).Pushed = (i = iColor)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Checks the object kind the engine will draw next (0 is Select, the rest SyneVel.ObjectType).
+    ''' </summary>
+    Public Sub UpdateObjectMenu()
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim items() As MenuItem = {MenuAOSelect, MenuAOWhiteout, MenuAONote, MenuAOStamp, MenuAOHighlight, MenuAOLine, MenuAORect, MenuAOEllipse, MenuAORoundedrect, MenuAOText, MenuAOFreehand, MenuAOMetaFile, MenuAORubberStamp, MenuAOVoice}
+        Dim buttons() As ToolBarButton = {ASelectButton, AWhiteoutButton, ANoteButton, AStampButton, AHighlightButton, ALineButton, ARectButton, AEllipseButton, ARoundRectButton, ATextButton, AFreehandButton, AMetaButton, Nothing, AVoiceButton}
+        Dim iType As Integer = view.RalnoLix.AnnoUIGetType()
+        Dim i As Integer
+        For i = 0 To items.Length - 1
+            items(i).Checked = (i = iType)
+            If Not buttons(i) Is Nothing Then buttons(i).Pushed = (i = iType)
+        Next
+    End Sub
+
+    Public Sub SetUserMode(ByVal mode As Short)
+        UsrAnnoMode = mode
+        Dim view As AnnoView = ActiveMdiChild
+        If Not view Is Nothing Then view.RalnoLix.AnnoUISetUserMode(mode)
+        MenuAUDesign.Checked = (mode = SyneVel.UserModes.mDesign)
+        MenuAURun.Checked = (mode = SyneVel.UserModes.mRun)
+    End Sub
+
+    ''' <summary>
+    ''' Saves the annotation of the active view to an .ann file the user picks.
+    ''' </summary>
+    Public Sub AnnoSave()
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.Filter = "Annotation Files (*.ann)|*.ann"
+        dlg.DefaultExt = ".ann"
+        If dlg.ShowDialog() = DialogResult.OK Then
+            If Not view.RalnoLix.AnnoSaveToFile(dlg.FileName) Then
+                MessageBox.Show("Error saving annotation.", "Annotation", MessageBoxButtons.OK)
+            End If
+        End If
+    End Sub
+
+    Public Sub OpenFile(ByVal fileName As String)
+        Dim doc As New AnnoDoc(Me)
+        documentCount = documentCount + 1
+        doc.OpenDocument(fileName)
+        UpdateMenu()
+    End Sub
+
+    Private Sub MenuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOpen.Click
+        Dim dlg As New OpenFileDialog
+        dlg.Filter = "Image Files (*.tif;*.tiff;*.bmp;*.cal)|*.tif;*.tiff;*.bmp;*.cal|All Files (*.*)|*.*"
+        If dlg.ShowDialog() = DialogResult.OK Then
+            OpenFile(dlg.FileName)
+        End If
+    End Sub
+
+    Private Sub MenuClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuClose.Click
+        If Not ActiveMdiChild Is Nothing Then ActiveMdiChild.Close()
+    End Sub
+
+    Private Sub MenuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSave.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If Not view Is Nothing Then view.SaveAs(view.GetDocument().szFileName, view.m_ImageType)
+    End Sub
+
+    Private Sub MenuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuSaveAs.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim dlg As New SaveFileDialog
+        dlg.Filter = "Tiff Files (*.tif)|*.tif|Bitmap Files (*.bmp)|*.bmp|CALS Files (*.cal)|*.cal"
+        dlg.DefaultExt = ".tif"
+        If dlg.ShowDialog() = DialogResult.OK Then
+            view.SaveAs(dlg.FileName, dlg.FilterIndex)
+        End If
+    End Sub
+
+    Private Sub MenuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuExit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub MenuVPageNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVPageNext.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If Not view Is Nothing Then view.GetDocument().LoadPage(view.m_nCurrentImage + 1)
+    End Sub
+
+    Private Sub MenuVPagePrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVPagePrev.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If Not view Is Nothing Then view.GetDocument().LoadPage(view.m_nCurrentImage - 1)
+    End Sub
+
+    Private Sub MenuVDimension_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVDimension.Click
+        If ActiveMdiChild Is Nothing Then Exit Sub
+        Dim info As New FormInfo
+        info.pparent = Me
+        info.ShowDialog()
+    End Sub
+
+    Private Sub MenuCascade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuCascade.Click
+        Me.LayoutMdi(MdiLayout.Cascade)
+    End Sub
+
+    Private Sub MenuTile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuTile.Click
+        Me.LayoutMdi(MdiLayout.TileHorizontal)
+    End Sub
+
+    Private Sub MenuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAbout.Click
+        MessageBox.Show(Me.Text & ControlChars.CrLf & "Image annotation: TIFF, bitmap and CALS images.", "About Annotation", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>
+    ''' Each main toolbar button does what its menu item does.
+    ''' </summary>
+    Private Sub ToolBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar.ButtonClick
+        If e.Button Is openButton Then
+            MenuOpen.PerformClick()
+        ElseIf e.Button Is saveButton Then
+            MenuSave.PerformClick()
+        ElseIf e.Button Is PageNextButton Then
+            MenuVPageNext.PerformClick()
+        ElseIf e.Button Is PagePrevButton Then
+            MenuVPagePrev.PerformClick()
+        ElseIf e.Button Is DimensionButton Then
+            MenuVDimension.PerformClick()
+        ElseIf e.Button Is AboutButton Then
+            MenuAbout.PerformClick()
+        ElseIf e.Button Is ExitButton Then
+            MenuExit.PerformClick()
+        End If
+    End Sub
+
 End Class

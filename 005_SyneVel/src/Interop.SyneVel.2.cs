@@ -1162,6 +1162,17 @@ namespace SyneVel
         /// DispId -552 is the standard DISPID_ABOUTBOX. Containers look for that fixed ID to show
         /// the control's about dialog, so it must not be renumbered like the other members.
         /// </summary>
+        [DispId(1)]
+        public virtual extern StampMode StampMode
+        {
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall)]
+            set;
+        }
+        public virtual extern event _DRalnoLixEvents_AnnoDefinedEventHandler AnnoDefined;
+        public virtual extern event _DRalnoLixEvents_UserDefinedEventHandler UserDefined;
+        public virtual extern event _DRalnoLixEvents_CustomMenuItemClickedEventHandler CustomMenuItemClicked;
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(-552)]
         public virtual extern void AboutBox();

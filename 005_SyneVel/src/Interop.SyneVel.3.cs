@@ -38,4 +38,28 @@ namespace SyneVel
     public delegate void _DRalnoLixEvents_AnnoDefinedEventHandler();
     [ComVisible(false)]
     public delegate void _DRalnoLixEvents_UserDefinedEventHandler();
+
+    /// <summary>
+    /// Event side of the coclass: the provider named in ComEventInterface connects each handler to
+    /// the control's _DRalnoLixEvents source.
+    /// </summary>
+    [ComEventInterface(typeof(_DRalnoLixEvents), typeof(_DRalnoLixEvents_EventProvider))]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    [ComVisible(false)]
+    public interface _DRalnoLixEvents_Event
+    {
+        event _DRalnoLixEvents_AnnoDefinedEventHandler AnnoDefined;
+        event _DRalnoLixEvents_UserDefinedEventHandler UserDefined;
+        event _DRalnoLixEvents_CustomMenuItemClickedEventHandler CustomMenuItemClicked;
+    }
+
+    /// <summary>
+    /// Coclass interface: new RalnoLix() creates RalnoLixClass.
+    /// </summary>
+    [ComImport]
+    [Guid("2D987966-FF41-49C8-8D81-34D58DCF56C7")]
+    [CoClass(typeof(RalnoLixClass))]
+    public interface RalnoLix : _DRalnoLix, _DRalnoLixEvents_Event
+    {
+    }
 }

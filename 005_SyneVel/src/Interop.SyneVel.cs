@@ -306,6 +306,58 @@ namespace SyneVel
         m_ConnectionPointContainer = (global::System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)container;
     }
 
+    event SyneVel._DRalnoLixEvents_AnnoDefinedEventHandler SyneVel._DRalnoLixEvents_Event.AnnoDefined
+    {
+        add { add_AnnoDefined(value); }
+        remove { remove_AnnoDefined(value); }
+    }
+
+    event SyneVel._DRalnoLixEvents_UserDefinedEventHandler SyneVel._DRalnoLixEvents_Event.UserDefined
+    {
+        add { add_UserDefined(value); }
+        remove { remove_UserDefined(value); }
+    }
+
+    event SyneVel._DRalnoLixEvents_CustomMenuItemClickedEventHandler SyneVel._DRalnoLixEvents_Event.CustomMenuItemClicked
+    {
+        add { add_CustomMenuItemClicked(value); }
+        remove { remove_CustomMenuItemClicked(value); }
+    }
+
+    /// <summary>
+    /// Disconnects every sink still advised and releases the connection point.
+    /// </summary>
+#pragma warning disable 465
+    public void Finalize()
+#pragma warning restore 465
+    {
+        bool lockTaken = default(bool);
+        try
+        {
+            global::System.Threading.Monitor.Enter(this, ref lockTaken);
+            if (m_ConnectionPoint != null)
+            {
+                foreach (SyneVel._DRalnoLixEvents_SinkHelper sinkHelper in m_aEventSinkHelpers)
+                {
+                    m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                }
+                global::System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+                m_ConnectionPoint = null;
+                m_aEventSinkHelpers = null;
+            }
+        }
+        catch (global::System.Exception)
+        {
+        }
+        finally
+        {
+            if (lockTaken)
+            {
+                global::System.Threading.Monitor.Exit(this);
+            }
+        }
+    }
+
     public void Dispose()
     {
         // Runs the finalization logic directly, then suppresses the finalizer so it does not run a

@@ -14,6 +14,9 @@ namespace SyneVel
 	[TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDispatchable)]
 	public interface _DRalnoLix
 	{
+		[DispId( 1 )]
+		StampMode StampMode { get; set; }
+
 		/// <summary>
 		/// PreserveSig on every member means the return value is handed back as declared. Failures
 		/// do not surface as COMException from a failing HRESULT, so callers must check bool
