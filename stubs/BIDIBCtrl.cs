@@ -18,7 +18,8 @@ namespace Stubs
                 using (Bitmap file = new Bitmap(stream))
                 {
                     Bitmap image = file.Clone(new Rectangle(0, 0, file.Width, file.Height), file.PixelFormat);
-                    image.SetResolution(file.HorizontalResolution, file.VerticalResolution);
+                    if (file.HorizontalResolution > 0 && file.VerticalResolution > 0)
+                        image.SetResolution(file.HorizontalResolution, file.VerticalResolution);
                     return HandleTable.Add(image);
                 }
             }

@@ -74,8 +74,7 @@ namespace Stubs
                 SetBilevelFields(tiff, width, height, dpi);
                 tiff.WriteRawStrip(0, file, 2048, file.Length - 2048);
             }
-            stream.Position = 0;
-            using (Tiff tiff = Tiff.ClientOpen("cals", "r", stream, new TiffStream()))
+            using (Tiff tiff = Tiff.ClientOpen("cals", "r", new MemoryStream(stream.ToArray()), new TiffStream()))
                 return HandleTable.Add(ReadPage(tiff));
         }
 
@@ -86,9 +85,8 @@ namespace Stubs
             MemoryStream stream = new MemoryStream();
             using (Tiff tiff = Tiff.ClientOpen("cals", "w", stream, new TiffStream()))
                 WritePage(tiff, image);
-            stream.Position = 0;
             byte[] data;
-            using (Tiff tiff = Tiff.ClientOpen("cals", "r", stream, new TiffStream()))
+            using (Tiff tiff = Tiff.ClientOpen("cals", "r", new MemoryStream(stream.ToArray()), new TiffStream()))
             {
                 data = new byte[tiff.RawStripSize(0)];
                 tiff.ReadRawStrip(0, data, 0, data.Length);

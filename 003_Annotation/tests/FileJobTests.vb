@@ -1,0 +1,107 @@
+Imports Annotation
+
+''' <summary>
+''' The file jobs of the main window, each through Form1 as a user's menu choice reaches it.
+''' </summary>
+Public Class FileJobTests
+    Implements IDisposable
+
+    Private ReadOnly mainWin As New Form1
+    Private ReadOnly dataDir As String = Path.Combine(Path.GetDirectoryName(GetType(FileJobTests).Assembly.Location), "data")
+
+    Public Sub New()
+        mainWin.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mainWin.Close()
+        mainWin.Dispose()
+    End Sub
+
+    Private Function Open(ByVal name As String) As AnnoView
+        mainWin.OpenFile(Path.Combine(dataDir, name))
+        Return mainWin.ActiveMdiChild
+    End Function
+
+    ''' <summary>
+    ''' Answers the next message box with the given result, as a user would, and keeps its caption.
+    ''' </summary>
+    Private Function AnswerMessageBox(ByVal answer As DialogResult) As Func(Of String)
+        Dim caption As String = Nothing
+        Dim timer As New Timer
+        timer.Interval = 50
+        AddHandler timer.Tick, Sub()
+                                   For Each box As Form In Application.OpenForms
+                                       If box.GetType().Name.Contains("MessageBox") Then
+                                           caption = box.Text
+                                           box.DialogResult = answer
+                                           timer.Stop()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return Function() caption
+    End Function
+
+    <Fact>
+    Public Sub OpeningTwoPageTiffShowsPageOneOfTwo()
+        Dim view As AnnoView = Open("two-pages.tif")
+        Assert.Equal(2, view.m_nNumOfPages)
+        Assert.Equal(0, view.m_nCurrentImage)
+        Assert.Equal(Path.Combine(dataDir, "two-pages.tif") & " - 2:1", view.Text)
+        Assert.Equal(64, view.BiDisp.ImageWidth)
+        Assert.True(mainWin.MenuViewImage.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PageForwardShowsPageTwoAndStopsAtTheLast()
+        Dim view As AnnoView = Open("two-pages.tif")
+        mainWin.MenuVPageNext.PerformClick()
+        Assert.Equal(1, view.m_nCurrentImage)
+        Assert.Equal(80, view.BiDisp.ImageWidth)
+        Assert.EndsWith(" - 2:2", view.Text)
+        mainWin.MenuVPageNext.PerformClick()
+        Assert.Equal(1, view.m_nCurrentImage)
+        mainWin.MenuVPagePrev.PerformClick()
+        Assert.Equal(64, view.BiDisp.ImageWidth)
+    End Sub
+
+    <Fact>
+    Public Sub BitmapAndCalsFilesOpen()
+        Dim bitmap As AnnoView = Open("picture.bmp")
+        Assert.Equal(2, bitmap.m_ImageType)
+        Assert.Equal(40, bitmap.BiDisp.ImageWidth)
+        Assert.Equal(24, bitmap.BiDisp.ColorDepth)
+        Dim cals As AnnoView = Open("page.cal")
+        Assert.Equal(3, cals.m_ImageType)
+        Assert.Equal(48, cals.BiDisp.ImageHeight)
+        Assert.Equal(1, cals.BiDisp.ColorDepth)
+    End Sub
+
+    <Fact>
+    Public Sub UnknownExtensionIsRefusedAndItsViewClosed()
+        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-notes.txt")
+        File.WriteAllText(fileName, "not an image")
+        Dim caption As Func(Of String) = AnswerMessageBox(DialogResult.OK)
+        mainWin.OpenFile(fileName)
+        Assert.Equal("Annotation", caption())
+        Assert.Empty(mainWin.MdiChildren)
+        Assert.False(mainWin.MenuViewImage.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsBitmapWritesAFileThatOpensAtTheSameSize()
+        Dim view As AnnoView = Open("two-pages.tif")
+        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-saved")
+        File.Delete(fileName & ".bmp")
+        AnswerMessageBox(DialogResult.No)
+        view.SaveAs(fileName, 2)
+        mainWin.OpenFile(fileName & ".bmp")
+        Dim saved As AnnoView = mainWin.ActiveMdiChild
+        Assert.Equal(2, saved.m_ImageType)
+        Assert.Equal(64, saved.BiDisp.ImageWidth)
+        Assert.Equal(48, saved.BiDisp.ImageHeight)
+    End Sub
+
+End Class
