@@ -162,7 +162,7 @@ Public Class AnnoView
                 Case DialogResult.Yes
                     Dim SaveFileDialog1 As New SaveFileDialog
                     Dim Ret As DialogResult
-                    SaveFileDialog1.Filter = "Tiff Files (*.tif)|*.tif|Bitmap Files (*.bmp)|*.bmp|Jpeg Files (*.jpg)|*.jpg|CALS Files (*.cal)|*.cal"
+                    SaveFileDialog1.Filter = "Tiff Files (*.tif)|*.tif|Bitmap Files (*.bmp)|*.bmp|CALS Files (*.cal)|*.cal"
                     SaveFileDialog1.DefaultExt = ".tif"
                     Ret = SaveFileDialog1.ShowDialog()
                     If Ret = DialogResult.OK Then

@@ -24,25 +24,24 @@ Public Class FileJobTests
     End Function
 
     ''' <summary>
-    ''' Answers the next message box with the given result, as a user would, and keeps its caption.
+    ''' Once a modal form that fits is shown, hands it to the action, as a user reads it, and ends
+    ''' it with the given result.
     ''' </summary>
-    Private Function AnswerMessageBox(ByVal answer As DialogResult) As Func(Of String)
-        Dim caption As String = Nothing
+    Private Sub WhenShown(ByVal typeName As String, ByVal action As Action(Of Form), ByVal answer As DialogResult)
         Dim timer As New Timer
         timer.Interval = 50
         AddHandler timer.Tick, Sub()
                                    For Each box As Form In Application.OpenForms
-                                       If box.GetType().Name.Contains("MessageBox") Then
-                                           caption = box.Text
-                                           box.DialogResult = answer
+                                       If box.GetType().Name.Contains(typeName) And box.Visible Then
                                            timer.Stop()
+                                           action(box)
+                                           box.DialogResult = answer
                                            Exit For
                                        End If
                                    Next
                                End Sub
         timer.Start()
-        Return Function() caption
-    End Function
+    End Sub
 
     <Fact>
     Public Sub OpeningTwoPageTiffShowsPageOneOfTwo()
@@ -80,12 +79,25 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
+    Public Sub DimensionsShowNameWidthHeightAndBitsPerPixel()
+        Dim view As AnnoView = Open("picture.bmp")
+        Dim shown() As String = Nothing
+        WhenShown("FormInfo", Sub(box)
+                                  Dim info As FormInfo = box
+                                  shown = New String() {info.fileName.Text, info.Lwidth.Text, info.Lheight.Text, info.bit.Text}
+                              End Sub, DialogResult.OK)
+        mainWin.MenuVDimension.PerformClick()
+        Assert.Equal(New String() {Path.Combine(dataDir, "picture.bmp"), "40", "30", "24"}, shown)
+    End Sub
+
+    <Fact>
     Public Sub UnknownExtensionIsRefusedAndItsViewClosed()
         Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-notes.txt")
         File.WriteAllText(fileName, "not an image")
-        Dim caption As Func(Of String) = AnswerMessageBox(DialogResult.OK)
+        Dim caption As String = Nothing
+        WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
         mainWin.OpenFile(fileName)
-        Assert.Equal("Annotation", caption())
+        Assert.Equal("Annotation", caption)
         Assert.Empty(mainWin.MdiChildren)
         Assert.False(mainWin.MenuViewImage.Visible)
     End Sub
@@ -95,7 +107,7 @@ Public Class FileJobTests
         Dim view As AnnoView = Open("two-pages.tif")
         Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-saved")
         File.Delete(fileName & ".bmp")
-        AnswerMessageBox(DialogResult.No)
+        WhenShown("MessageBox", Sub(box) Return, DialogResult.No)
         view.SaveAs(fileName, 2)
         mainWin.OpenFile(fileName & ".bmp")
         Dim saved As AnnoView = mainWin.ActiveMdiChild
