@@ -38,12 +38,12 @@ namespace Stubs
                 return tiff == null ? 0 : tiff.NumberOfDirectories();
         }
 
-        /// <summary>Writes the image as a new last page when append is set and the file exists.</summary>
-        public bool SaveDIBInTiffFormat(string fileName, long hDib, int compression, bool append)
+        /// <summary>Replaces the file when overwrite is set; otherwise adds the image as a new last page.</summary>
+        public bool SaveDIBInTiffFormat(string fileName, long hDib, int compression, bool overwrite)
         {
             Bitmap image = HandleTable.Get<Bitmap>(hDib);
             if (image == null) { lastError = 1; return false; }
-            using (Tiff tiff = Tiff.Open(fileName, append && File.Exists(fileName) ? "a" : "w"))
+            using (Tiff tiff = Tiff.Open(fileName, !overwrite && File.Exists(fileName) ? "a" : "w"))
             {
                 if (tiff == null) { lastError = 2; return false; }
                 WritePage(tiff, image);
