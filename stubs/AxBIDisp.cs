@@ -145,14 +145,14 @@ namespace AxBIDISPLib
         {
             Graphics graphics = CreateGraphics();
             graphics.Transform = ImageToScreen();
-            return HandleTable.Add(graphics);
+            return HandleTable.Add(new DeviceContext { Graphics = graphics, Window = this });
         }
 
         public void ReleaseDC(long hDC)
         {
-            Graphics graphics = HandleTable.Get<Graphics>(hDC);
+            DeviceContext dc = HandleTable.Get<DeviceContext>(hDC);
             HandleTable.Remove(hDC);
-            if (graphics != null) graphics.Dispose();
+            if (dc != null) dc.Graphics.Dispose();
         }
 
         public void UpdateControl(int top, int bottom, int left, int right)
@@ -184,7 +184,7 @@ namespace AxBIDISPLib
             if (image == null) return;
             e.Graphics.Transform = ImageToScreen();
             e.Graphics.DrawImage(image, 0, 0, image.Width, image.Height);
-            long hDC = HandleTable.Add(e.Graphics);
+            long hDC = HandleTable.Add(new DeviceContext { Graphics = e.Graphics, Window = this });
             try
             {
                 if (PaintEvent != null) PaintEvent(this, new _DBIDispEvents_PaintEvent(hDC));

@@ -1,6 +1,8 @@
 // Stand-in for the Windows handles that the image DLLs and the display control hand out (DIB and
 // DC handles): a table from numbers to the objects they name, shared by the stand-ins.
 using System.Collections.Generic;
+using System.Drawing;
+using System.Windows.Forms;
 
 namespace Stubs
 {
@@ -25,5 +27,12 @@ namespace Stubs
         {
             lock (objects) { objects.Remove(handle); }
         }
+    }
+
+    /// <summary>What a DC handle names: a Graphics that draws in image coordinates, and its window.</summary>
+    public class DeviceContext
+    {
+        public Graphics Graphics;
+        public Control Window;
     }
 }

@@ -224,7 +224,7 @@ Public Class AnnoView
     ''' "a.emf" passes). Returns True even when the engine rejects the metafile, after showing a
     ''' message.
     ''' </summary>
-    Private Function LoadMetaImage() As Boolean
+    Public Function LoadMetaImage() As Boolean
         Dim fdOpenImageFile As New OpenFileDialog
         fdOpenImageFile.Filter = "Enhanced Meta Files (*.emf)|*.emf"
         fdOpenImageFile.FileName = ""
@@ -251,7 +251,7 @@ Public Class AnnoView
     ''' FilterIndex 1 loads page 0 of a TIFF, 2 loads a bitmap. Like LoadMetaImage, a failed load
     ''' still returns True after a message.
     ''' </summary>
-    Private Function LoadStampImage() As Boolean
+    Public Function LoadStampImage() As Boolean
         Dim fdOpenImageFile As New OpenFileDialog
         fdOpenImageFile.Filter = "Tiff Files (*.tif)|*.tif;*.tiff|Bitmap Files (*.bmp)|*.bmp"
         fdOpenImageFile.FileName = ""

@@ -80,7 +80,7 @@ Partial Public Class Form1
     Public Sub UpdateColorMenu()
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim items() As MenuItem = {MenuALBlack, MenuALDarkGray, MenuALBlue, MenuALRed, MenuALPurple, MenuALGreen, MenuALCyan, MenuALYellow, MenuALLightGray, MenuALWhite}
+        Dim items() As MenuItem = ColorItems()
         Dim buttons() As ToolBarButton = ColorButtons()
         Dim iColor As Integer = view.RalnoLix.AnnoUIGetColor()
         Dim i As Integer
