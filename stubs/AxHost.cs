@@ -43,6 +43,12 @@ namespace AxSyneVel
             controlSetVisibleCore(this, value);
         }
 
+        /// <summary>The hidden control has no mnemonics; Mono's AxHost throws here.</summary>
+        protected override bool ProcessMnemonic(char charCode)
+        {
+            return false;
+        }
+
         [Browsable(false)]
         public new State OcxState { get; set; }
 
