@@ -382,7 +382,7 @@ namespace Stubs
                 popup.MenuItems.Add(item);
             }
             Point[] at = { new Point(x, y) };
-            dc.Graphics.TransformPoints(CoordinateSpace.Device, CoordinateSpace.World, at);
+            using (Matrix toScreen = dc.Graphics.Transform) toScreen.TransformPoints(at);
             LastMenu = popup;
             popup.Show(dc.Window, at[0]);
             return false;

@@ -4,44 +4,7 @@ Imports Annotation
 ''' The file jobs of the main window, each through Form1 as a user's menu choice reaches it.
 ''' </summary>
 Public Class FileJobTests
-    Implements IDisposable
-
-    Private ReadOnly mainWin As New Form1
-    Private ReadOnly dataDir As String = Path.Combine(Path.GetDirectoryName(GetType(FileJobTests).Assembly.Location), "data")
-
-    Public Sub New()
-        mainWin.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mainWin.Close()
-        mainWin.Dispose()
-    End Sub
-
-    Private Function Open(ByVal name As String) As AnnoView
-        mainWin.OpenFile(Path.Combine(dataDir, name))
-        Return mainWin.ActiveMdiChild
-    End Function
-
-    ''' <summary>
-    ''' Once a modal form that fits is shown, hands it to the action, as a user reads it, and ends
-    ''' it with the given result.
-    ''' </summary>
-    Private Sub WhenShown(ByVal typeName As String, ByVal action As Action(Of Form), ByVal answer As DialogResult)
-        Dim timer As New Timer
-        timer.Interval = 50
-        AddHandler timer.Tick, Sub()
-                                   For Each box As Form In Application.OpenForms
-                                       If box.GetType().Name.Contains(typeName) And box.Visible Then
-                                           timer.Stop()
-                                           action(box)
-                                           box.DialogResult = answer
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-    End Sub
+    Inherits MainWindowTest
 
     <Fact>
     Public Sub OpeningTwoPageTiffShowsPageOneOfTwo()

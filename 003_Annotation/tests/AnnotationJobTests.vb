@@ -1,0 +1,290 @@
+Imports System.Drawing
+Imports Annotation
+
+''' <summary>
+''' The Annotation menu's jobs, each from Form1's menu and the mouse and keys on a view's display.
+''' </summary>
+Public Class AnnotationJobTests
+    Inherits MainWindowTest
+
+    Private ReadOnly red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
+    Private ReadOnly blue As Integer = Color.FromArgb(0, 0, 255).ToArgb()
+    Private ReadOnly white As Integer = Color.White.ToArgb()
+
+    Private Function DrawRectangle(ByVal view As AnnoView) As AnnoView
+        mainWin.MenuAORect.PerformClick()
+        Drag(view, 100, 100, 160, 140)
+        Return view
+    End Function
+
+    ''' <summary>
+    ''' Pixels of the colour in the area; Nothing counts every pixel that is not white (text is
+    ''' drawn smoothed).
+    ''' </summary>
+    Private Function CountOf(ByVal picture As Bitmap, ByVal argb As Integer?, ByVal area As Rectangle) As Integer
+        Dim n As Integer = 0
+        For x As Integer = area.Left To area.Right - 1
+            For y As Integer = area.Top To area.Bottom - 1
+                Dim pixel As Integer = picture.GetPixel(x, y).ToArgb()
+                If If(argb.HasValue, pixel = argb.Value, pixel <> white) Then n += 1
+            Next
+        Next
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub RectangleDrawnWithTheMouseShowsInTheChosenColour()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuALBlue.PerformClick()
+        DrawRectangle(view)
+        Assert.True(mainWin.MenuAORect.Checked)
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(blue, picture.GetPixel(100, 120).ToArgb())
+        Assert.Equal(blue, picture.GetPixel(160, 120).ToArgb())
+        Assert.Equal(white, picture.GetPixel(130, 120).ToArgb())
+        Assert.True(mainWin.MenuALBlue.Checked)
+        Assert.True(mainWin.ABlueButton.Pushed)
+    End Sub
+
+    <Fact>
+    Public Sub RunModeClickAndDoubleClickRaiseTheEngineEvents()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        mainWin.MenuAURun.PerformClick()
+        Assert.True(mainWin.MenuAURun.Checked)
+        Dim captions As New List(Of String)
+        WhenShown("MessageBox", Sub(box) captions.Add(box.Text), DialogResult.OK)
+        Mouse(view, "MouseDown", MouseButtons.Left, 130, 100)
+        Assert.Equal(6, view.RalnoLix.GetEventObjType())
+        Dim x, y, width, height As Integer
+        view.RalnoLix.GetEventObjArea(x, y, width, height)
+        Assert.Equal(New Integer() {100, 100, 60, 40}, New Integer() {x, y, width, height})
+        WhenShown("MessageBox", Sub(box) captions.Add(box.Text), DialogResult.OK)
+        Mouse(view, "DoubleClick", MouseButtons.Left, 130, 100)
+        Assert.Equal(New String() {"Annotation Sample", "Annotation Sample"}, captions.ToArray())
+        mainWin.MenuAUDesign.PerformClick()
+        Mouse(view, "MouseDown", MouseButtons.Left, 130, 100)
+        Assert.Equal(2, captions.Count)
+    End Sub
+
+    <Fact>
+    Public Sub TypedCharactersReachTheTextObject()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAOText.PerformClick()
+        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
+        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Dim box As New Rectangle(100, 100, 120, 40)
+        Dim frame As Integer = CountOf(Shown(view), Nothing, box)
+        Type(view, "WWW")
+        Dim written As Integer = CountOf(Shown(view), Nothing, box)
+        Assert.True(written > frame)
+        Type(view, ChrW(8))
+        Assert.InRange(CountOf(Shown(view), Nothing, box), frame + 1, written - 1)
+    End Sub
+
+    <Fact>
+    Public Sub RotatingTheSelectedObjectTurnsItAboutItsCentre()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAORect.PerformClick()
+        Drag(view, 100, 100, 160, 120)
+        mainWin.MenuAR90.PerformClick()
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(red, picture.GetPixel(120, 85).ToArgb())
+        Assert.Equal(white, picture.GetPixel(105, 100).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub LineWidthAndLineTypeChangeTheLine()
+        Dim view As AnnoView = Open("picture.bmp")
+        WhenShown("FormLineWidth", Sub(box)
+                                       Dim dlg As FormLineWidth = box
+                                       dlg.listBox.SelectedIndex = 6
+                                       dlg.buttonOK.PerformClick()
+                                   End Sub, DialogResult.None)
+        mainWin.MenuALineWidth.PerformClick()
+        Assert.Equal(7, view.RalnoLix.AnnoUIGetLineWidth())
+        mainWin.MenuALDoubleFilledArrow.PerformClick()
+        Assert.True(mainWin.MenuALDoubleFilledArrow.Checked)
+        mainWin.MenuAOLine.PerformClick()
+        Drag(view, 100, 150, 300, 150)
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(red, picture.GetPixel(200, 147).ToArgb())
+        Assert.True(CountOf(picture, red, New Rectangle(90, 120, 40, 60)) > CountOf(picture, red, New Rectangle(180, 120, 40, 60)))
+    End Sub
+
+    <Fact>
+    Public Sub TextAlignmentMovesTheTextInItsBox()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAOText.PerformClick()
+        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
+        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Type(view, "W")
+        mainWin.MenuATLeft.PerformClick()
+        Assert.True(CountOf(Shown(view), Nothing, New Rectangle(100, 100, 30, 40)) > 0)
+        mainWin.MenuATRight.PerformClick()
+        mainWin.MenuATBottom.PerformClick()
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(0, CountOf(picture, Nothing, New Rectangle(100, 100, 30, 40)))
+        Assert.True(CountOf(picture, Nothing, New Rectangle(190, 120, 30, 20)) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub FontAndColourDialogsChangeTheSelectedObject()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAONote.PerformClick()
+        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
+        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Type(view, "WW")
+        Dim box As New Rectangle(100, 100, 120, 40)
+        Dim black As Integer = Color.Black.ToArgb()
+        Dim small As Integer = CountOf(Shown(view), black, box)
+        WhenShown("DialogForm", Sub(dlg) CType(CommonDialogOf(dlg), FontDialog).Font = New Font("Arial", 18, FontStyle.Bold), DialogResult.OK)
+        mainWin.MenuAFont.PerformClick()
+        Assert.True(CountOf(Shown(view), black, box) > small)
+        WhenShown("DialogForm", Sub(dlg) CType(CommonDialogOf(dlg), ColorDialog).Color = Color.Lime, DialogResult.OK)
+        mainWin.MenuAChangeNoteTextColor.PerformClick()
+        Assert.Equal(0, CountOf(Shown(view), black, box))
+        WhenShown("DialogForm", Sub(dlg) CType(CommonDialogOf(dlg), ColorDialog).Color = Color.FromArgb(10, 20, 30), DialogResult.OK)
+        mainWin.MenuACCustomize.PerformClick()
+        Assert.Equal(Color.FromArgb(10, 20, 30).ToArgb(), Shown(view).GetPixel(105, 135).ToArgb())
+        Assert.False(mainWin.MenuALRed.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub CopyPasteAndCutGoThroughTheClipboard()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        mainWin.MenuAECopy.PerformClick()
+        mainWin.MenuAEPaste.PerformClick()
+        Assert.Equal(red, Shown(view).GetPixel(110, 130).ToArgb())
+        mainWin.MenuAECut.PerformClick()
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(white, picture.GetPixel(110, 130).ToArgb())
+        Assert.Equal(red, picture.GetPixel(100, 120).ToArgb())
+        Dim other As AnnoView = Open("page.cal")
+        mainWin.MenuAEPaste.PerformClick()
+        Assert.Equal(red, Shown(other).GetPixel(120, 130).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub UndoTakesBackAsManyChangesAsTheUndoLevel()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        mainWin.MenuEUAnnotation.PerformClick()
+        Assert.Equal(white, Shown(view).GetPixel(100, 120).ToArgb())
+        WhenShown("Form", Sub(box)
+                              box.Controls.OfType(Of TextBox)().First().Text = "0"
+                              CType(box.AcceptButton, Button).PerformClick()
+                          End Sub, DialogResult.None)
+        mainWin.MenuEUSet.PerformClick()
+        Assert.Equal(0, mainWin.UndoLevel)
+        DrawRectangle(view)
+        mainWin.MenuEUAnnotation.PerformClick()
+        Assert.Equal(red, Shown(view).GetPixel(100, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub LayerDialogChoosesTheActiveAndTheViewableLayer()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        WhenShown("FormLayer", Sub(box)
+                                   Dim dlg As FormLayer = box
+                                   Assert.Equal("ALL LAYERS", dlg.Viewable.Text)
+                                   dlg.Active.Text = "2"
+                                   dlg.Viewable.Text = "2"
+                                   dlg.buttonOK.PerformClick()
+                               End Sub, DialogResult.None)
+        mainWin.MenuALayer.PerformClick()
+        Assert.Equal(2, view.RalnoLix.GetCurrentLayer())
+        Assert.Equal(white, Shown(view).GetPixel(100, 120).ToArgb())
+        mainWin.MenuAOEllipse.PerformClick()
+        Drag(view, 200, 100, 260, 140)
+        Assert.Equal(red, Shown(view).GetPixel(200, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub AnnotationSavedToAFileLoadsIntoAnotherView()
+        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-saved.ann")
+        File.Delete(fileName)
+        DrawRectangle(Open("picture.bmp"))
+        ChooseFile(fileName)
+        mainWin.MenuASave.PerformClick()
+        Assert.True(File.Exists(fileName))
+        Dim other As AnnoView = Open("page.cal")
+        ChooseFile(fileName)
+        mainWin.MenuALoad.PerformClick()
+        Assert.Equal(red, Shown(other).GetPixel(100, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub AnnotationSavedIntoATiffComesBackWithIt()
+        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-pages.tif")
+        File.Copy(Path.Combine(dataDir, "two-pages.tif"), fileName, True)
+        mainWin.OpenFile(fileName)
+        Dim view As AnnoView = DrawRectangle(mainWin.ActiveMdiChild)
+        Dim asked As String = Nothing
+        WhenShown("MessageBox", Sub(box) asked = box.Text, DialogResult.Yes)
+        view.Close()
+        Assert.Equal("Annotation", asked)
+        mainWin.OpenFile(fileName)
+        Assert.Equal(red, Shown(mainWin.ActiveMdiChild).GetPixel(100, 120).ToArgb())
+        mainWin.MenuVPageNext.PerformClick()
+        Assert.Equal(white, Shown(mainWin.ActiveMdiChild).GetPixel(100, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub BurningInDrawsTheObjectsIntoTheImage()
+        Dim view As AnnoView = Open("two-pages.tif")
+        mainWin.MenuAORect.PerformClick()
+        Drag(view, 10, 10, 50, 40)
+        mainWin.MenuABurn.PerformClick()
+        Assert.True(view.GetDocument().isDirty)
+        Assert.Equal(24, view.BiDisp.ColorDepth)
+        Assert.Equal(red, Shown(view).GetPixel(10, 25).ToArgb())
+        mainWin.MenuAURun.PerformClick()
+        Mouse(view, "MouseDown", MouseButtons.Left, 10, 25)
+        Assert.Equal(-1, view.RalnoLix.GetEventObjType())
+    End Sub
+
+    <Fact>
+    Public Sub CustomPopUpMenuShowsOnARightClickAndReportsTheItemChosen()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        WhenShown("FormAddCustomMenu", Sub(box)
+                                           Dim dlg As FormAddCustomMenu = box
+                                           dlg.textName.Text = "Approve"
+                                           dlg.numReturnValue.Value = 7
+                                           dlg.buttonOK.PerformClick()
+                                       End Sub, DialogResult.None)
+        Dim customMenu As MenuItem = mainWin.MenuAnnotation.MenuItems(16)
+        customMenu.MenuItems(0).PerformClick()
+        Assert.Equal(1, view.RalnoLix.AnnoGetMenuItemsCount(view.m_iCustomMenu))
+        Dim caption As String = Nothing
+        Dim items As New List(Of String)
+        Dim chooser As New Threading.Timer(Sub(state)
+                                               Dim popup As ContextMenu = Stubs.RalnoLixEngine.LastMenu
+                                               If popup Is Nothing Then Exit Sub
+                                               view.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      For Each item As MenuItem In popup.MenuItems
+                                                                                          items.Add(item.Text)
+                                                                                      Next
+                                                                                      WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
+                                                                                      popup.MenuItems(0).PerformClick()
+                                                                                      GetType(ContextMenu).GetMethod("Hide", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).Invoke(popup, Nothing)
+                                                                                  End Sub))
+                                           End Sub, Nothing, 300, Threading.Timeout.Infinite)
+        Stubs.RalnoLixEngine.LastMenu = Nothing
+        Mouse(view, "MouseDown", MouseButtons.Right, 130, 100)
+        chooser.Dispose()
+        Assert.Equal(New String() {"Approve"}, items.ToArray())
+        Assert.Equal("Annotation Sample", caption)
+        WhenShown("FormModifyCustomMenu", Sub(box)
+                                              Dim dlg As FormModifyCustomMenu = box
+                                              Assert.Equal("Approve", dlg.textName.Text)
+                                              dlg.textName.Text = "Reject"
+                                              dlg.checkDisabled.Checked = True
+                                              dlg.buttonOK.PerformClick()
+                                          End Sub, DialogResult.None)
+        customMenu.MenuItems(1).PerformClick()
+        Assert.Equal("Reject", view.RalnoLix.AnnoGetMenuItemName(view.m_iCustomMenu, 0))
+        Assert.False(view.RalnoLix.AnnoIsMenuItemEnabled(view.m_iCustomMenu, 0))
+        customMenu.MenuItems(2).PerformClick()
+        Assert.Equal(0, view.m_iCustomMenu)
+    End Sub
+
+End Class
