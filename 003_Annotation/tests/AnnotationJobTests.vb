@@ -206,10 +206,49 @@ Public Class AnnotationJobTests
         ChooseFile(fileName)
         mainWin.MenuASave.PerformClick()
         Assert.True(File.Exists(fileName))
+        Dim selectedName As String = Path.Combine(Path.GetTempPath(), "annotation-selected.ann")
+        mainWin.MenuAOEllipse.PerformClick()
+        Drag(mainWin.ActiveMdiChild, 200, 100, 260, 140)
+        ChooseFile(selectedName)
+        mainWin.MenuASaveSel.PerformClick()
         Dim other As AnnoView = Open("page.cal")
         ChooseFile(fileName)
         mainWin.MenuALoad.PerformClick()
         Assert.Equal(red, Shown(other).GetPixel(100, 120).ToArgb())
+        Assert.Equal(white, Shown(other).GetPixel(200, 120).ToArgb())
+        Dim third As AnnoView = Open("picture.bmp")
+        ChooseFile(selectedName)
+        mainWin.MenuALoad.PerformClick()
+        Dim picture As Bitmap = Shown(third)
+        Assert.Equal(white, picture.GetPixel(100, 120).ToArgb())
+        Assert.Equal(red, picture.GetPixel(200, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub SelectToolMovesTheObjectDraggedAndDeselectDropsIt()
+        Dim view As AnnoView = DrawRectangle(Open("picture.bmp"))
+        mainWin.MenuAOSelect.PerformClick()
+        Assert.True(mainWin.MenuAOSelect.Checked)
+        Drag(view, 100, 120, 120, 150)
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(red, picture.GetPixel(120, 150).ToArgb())
+        Assert.Equal(white, picture.GetPixel(100, 120).ToArgb())
+        Dim framed As Integer = CountOf(picture, Nothing, New Rectangle(110, 125, 80, 60))
+        mainWin.MenuAODeselect.PerformClick()
+        Assert.True(CountOf(Shown(view), Nothing, New Rectangle(110, 125, 80, 60)) < framed)
+    End Sub
+
+    <Fact>
+    Public Sub StampShowsTheImageChosen()
+        Dim view As AnnoView = Open("picture.bmp")
+        ChooseFile(Path.Combine(dataDir, "two-pages.tif"))
+        mainWin.MenuAOStamp.PerformClick()
+        Assert.True(mainWin.MenuAOStamp.Checked)
+        Drag(view, 100, 100, 164, 148)
+        Dim black As Integer = Color.Black.ToArgb()
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(black, picture.GetPixel(110, 110).ToArgb())
+        Assert.Equal(white, picture.GetPixel(120, 110).ToArgb())
     End Sub
 
     <Fact>
