@@ -8,7 +8,7 @@ passed=0; failed=0
 for project in */tests/*.??proj; do
   dotnet build "$project" -nologo -v quiet
   dll="$(dirname "$project")/bin/Debug/net48/$(basename "${project%.*}").dll"
-  cmd=(mono "$runner" "$dll" -parallel none -noshadow)
+  cmd=(timeout 900 mono "$runner" "$dll" -parallel none -noshadow)
   if [ -z "${DISPLAY:-}" ]; then cmd=(xvfb-run -a -s "-screen 0 1280x1024x24" "${cmd[@]}"); fi
   out="$("${cmd[@]}" 2>&1)" || true
   echo "$out"

@@ -207,6 +207,7 @@ Public Class AnnotationJobTests
         mainWin.MenuASave.PerformClick()
         Assert.True(File.Exists(fileName))
         Dim selectedName As String = Path.Combine(Path.GetTempPath(), "annotation-selected.ann")
+        File.Delete(selectedName)
         mainWin.MenuAOEllipse.PerformClick()
         Drag(mainWin.ActiveMdiChild, 200, 100, 260, 140)
         ChooseFile(selectedName)
