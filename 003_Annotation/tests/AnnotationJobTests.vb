@@ -240,6 +240,29 @@ Public Class AnnotationJobTests
     End Sub
 
     <Fact>
+    Public Sub MetafileObjectIsPlacedWhereDrawn()
+        Dim view As AnnoView = Open("picture.bmp")
+        ChooseFile(Path.Combine(dataDir, "shape.emf"))
+        mainWin.MenuAOMetaFile.PerformClick()
+        Assert.True(mainWin.MenuAOMetaFile.Checked)
+        Drag(view, 100, 100, 200, 200)
+        Assert.Equal(red, Shown(view).GetPixel(100, 150).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub AnnotationToolbarButtonsDoWhatTheirMenuItemsDo()
+        Dim view As AnnoView = Open("picture.bmp")
+        Dim click As Reflection.MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        click.Invoke(mainWin.AnnoToolBar, New Object() {New ToolBarButtonClickEventArgs(mainWin.AGreenButton)})
+        click.Invoke(mainWin.AnnoToolBar, New Object() {New ToolBarButtonClickEventArgs(mainWin.AEllipseButton)})
+        Assert.True(mainWin.MenuAOEllipse.Checked)
+        Assert.True(mainWin.AEllipseButton.Pushed)
+        Assert.True(mainWin.MenuALGreen.Checked)
+        Drag(view, 100, 100, 160, 140)
+        Assert.Equal(Color.FromArgb(0, 128, 0).ToArgb(), Shown(view).GetPixel(100, 120).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub StampShowsTheImageChosen()
         Dim view As AnnoView = Open("picture.bmp")
         ChooseFile(Path.Combine(dataDir, "two-pages.tif"))
