@@ -4,6 +4,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+bash stubs/pdf-printer.sh
 passed=0; failed=0
 for project in */tests/*.??proj; do
   dotnet build "$project" -nologo -v quiet

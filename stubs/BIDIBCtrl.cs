@@ -18,8 +18,8 @@ namespace Stubs
                 using (Bitmap file = new Bitmap(stream))
                 {
                     Bitmap image = file.Clone(new Rectangle(0, 0, file.Width, file.Height), file.PixelFormat);
-                    if (file.HorizontalResolution > 0 && file.VerticalResolution > 0)
-                        image.SetResolution(file.HorizontalResolution, file.VerticalResolution);
+                    // a file that names no resolution is taken as 96 DPI
+                    image.SetResolution(file.HorizontalResolution > 0 ? file.HorizontalResolution : 96, file.VerticalResolution > 0 ? file.VerticalResolution : 96);
                     return HandleTable.Add(image);
                 }
             }

@@ -23,6 +23,11 @@ namespace Stubs
             return value as T;
         }
 
+        public static void Replace(long handle, object value)
+        {
+            lock (objects) { objects[handle] = value; }
+        }
+
         public static void Remove(long handle)
         {
             lock (objects) { objects.Remove(handle); }

@@ -608,6 +608,44 @@ namespace Stubs
             return RotateSelected(3);
         }
 
+        // ---- the image turned or flipped under the objects of the page ----
+
+        /// <summary>Moves the page's objects as the image moves; the extent is the image's before.</summary>
+        void FollowImage(Func<Point, Point> move, int quarters)
+        {
+            foreach (AnnoObject o in objects.FindAll(o => o.Page == page))
+            {
+                for (int i = 0; i < o.Points.Count; i++) o.Points[i] = move(o.Points[i]);
+                o.Rotation = (o.Rotation + 90 * quarters) % 360;
+            }
+            changed = true;
+        }
+
+        public void AnnoUIRotate90()
+        {
+            FollowImage(p => new Point(extent.Height - p.Y, p.X), 1);
+        }
+
+        public void AnnoUIRotate180()
+        {
+            FollowImage(p => new Point(extent.Width - p.X, extent.Height - p.Y), 2);
+        }
+
+        public void AnnoUIRotate270()
+        {
+            FollowImage(p => new Point(p.Y, extent.Width - p.X), 3);
+        }
+
+        public void AnnoUIFlipHorizontal()
+        {
+            FollowImage(p => new Point(extent.Width - p.X, p.Y), 0);
+        }
+
+        public void AnnoUIFlipVertical()
+        {
+            FollowImage(p => new Point(p.X, extent.Height - p.Y), 0);
+        }
+
         // ---- the event object ----
 
         public short GetEventObjType()

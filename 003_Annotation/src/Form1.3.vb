@@ -202,21 +202,10 @@ Partial Public Class Form1
     ''' Each main toolbar button does what its menu item does.
     ''' </summary>
     Private Sub ToolBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar.ButtonClick
-        If e.Button Is openButton Then
-            MenuOpen.PerformClick()
-        ElseIf e.Button Is saveButton Then
-            MenuSave.PerformClick()
-        ElseIf e.Button Is PageNextButton Then
-            MenuVPageNext.PerformClick()
-        ElseIf e.Button Is PagePrevButton Then
-            MenuVPagePrev.PerformClick()
-        ElseIf e.Button Is DimensionButton Then
-            MenuVDimension.PerformClick()
-        ElseIf e.Button Is AboutButton Then
-            MenuAbout.PerformClick()
-        ElseIf e.Button Is ExitButton Then
-            MenuExit.PerformClick()
-        End If
+        Dim buttons() As ToolBarButton = {openButton, saveButton, printButton, ShowNormalButton, ShowDPIButton, ShowWidthButton, ShowWindowButton, ShowCenterButton, ZoomInButton, ZoomoutButton, ZoomButton, MagnifyButton, PageNextButton, PagePrevButton, Rotate90Button, Rotate270Button, FlipHorButton, FlipVertButton, InvertButton, DimensionButton, AboutButton, ExitButton}
+        Dim items() As MenuItem = {MenuOpen, MenuSave, MenuPrint, MenuVNormal, MenuVScaleDPI, MenuVFittoWidth, MenuVFittoWindow, MenuVCenter, MenuVZoomIn, MenuVZoomOut, MenuVZoom, MenuVMagnify, MenuVPageNext, MenuVPagePrev, MenuIR90, MenuIR270, MenuIFHoriz, MenuIFVert, MenuIInvert, MenuVDimension, MenuAbout, MenuExit}
+        Dim i As Integer = Array.IndexOf(buttons, e.Button)
+        If i >= 0 Then items(i).PerformClick()
     End Sub
 
 End Class

@@ -1,4 +1,160 @@
+Imports System.Drawing.Printing
+
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' The View and Image menus: each handler works on the display of the active view; when the
+    ''' image's geometry changes, the annotation follows it.
+    ''' </summary>
+    Private Sub MenuViewMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVNormal.Click, MenuVFittoWindow.Click, MenuVFittoWidth.Click, MenuVScaleDPI.Click, MenuVCenter.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim items() As MenuItem = {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}
+        Dim buttons() As ToolBarButton = {ShowNormalButton, ShowWindowButton, ShowWidthButton, ShowDPIButton, ShowCenterButton}
+        view.BiDisp.ViewMode = Array.IndexOf(items, sender)
+        Dim i As Integer
+        For i = 0 To items.Length - 1
+            items(i).Checked = items(i) Is sender
+            buttons(i).Pushed = items(i) Is sender
+        Next
+        view.RalnoLix.AnnoUISetRecalc(True)
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
+    End Sub
+
+    Private Sub MenuVZoomMagnify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVZoom.Click, MenuVMagnify.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        If sender Is MenuVZoom Then
+            view.BiDisp.Zoom = IIf(view.BiDisp.Zoom = 0, 1, 0)
+            MenuVZoom.Checked = view.BiDisp.Zoom <> 0
+            ZoomButton.Pushed = MenuVZoom.Checked
+        Else
+            view.BiDisp.Magnify = IIf(view.BiDisp.Magnify = 0, 1, 0)
+            MenuVMagnify.Checked = view.BiDisp.Magnify <> 0
+            MagnifyButton.Pushed = MenuVMagnify.Checked
+        End If
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
+    End Sub
+
+    Private Sub MenuVZoomInOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVZoomIn.Click, MenuVZoomOut.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        If sender Is MenuVZoomIn Then
+            view.BiDisp.ZoomIn()
+        Else
+            view.BiDisp.ZoomOut()
+        End If
+        view.RalnoLix.AnnoUISetRecalc(True)
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
+    End Sub
+
+    Private Sub MenuVRulers_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVRulers.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        view.BiDisp.Rulers = Not view.BiDisp.Rulers
+        MenuVRulers.Checked = view.BiDisp.Rulers
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Both View menus show and hide the two toolbars, and both keep their check marks in step.
+    ''' </summary>
+    Private Sub MenuVToolBars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVToolBar.Click, MenuVToolBar1.Click, MenuVAnnoToolBar.Click, MenuVAnnoToolBar1.Click
+        Dim bar As ToolBar = IIf(sender Is MenuVToolBar Or sender Is MenuVToolBar1, ToolBar, AnnoToolBar)
+        bar.Visible = Not bar.Visible
+        MenuVToolBar.Checked = ToolBar.Visible
+        MenuVToolBar1.Checked = ToolBar.Visible
+        MenuVAnnoToolBar.Checked = AnnoToolBar.Visible
+        MenuVAnnoToolBar1.Checked = AnnoToolBar.Visible
+    End Sub
+
+    Private Sub MenuImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuIFHoriz.Click, MenuIFVert.Click, MenuIInvert.Click, MenuIR90.Click, MenuIR180.Click, MenuIR270.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        If sender Is MenuIFHoriz Then
+            view.BiDisp.FlipHorizontal()
+            view.RalnoLix.AnnoUIFlipHorizontal()
+        ElseIf sender Is MenuIFVert Then
+            view.BiDisp.FlipVertical()
+            view.RalnoLix.AnnoUIFlipVertical()
+        ElseIf sender Is MenuIInvert Then
+            view.BiDisp.Invert()
+        ElseIf sender Is MenuIR90 Then
+            view.BiDisp.Rotate(90)
+            view.RalnoLix.AnnoUIRotate90()
+        ElseIf sender Is MenuIR180 Then
+            view.BiDisp.Rotate(180)
+            view.RalnoLix.AnnoUIRotate180()
+        Else
+            view.BiDisp.Rotate(270)
+            view.RalnoLix.AnnoUIRotate270()
+        End If
+        ImageChanged(view)
+    End Sub
+
+    Private Sub ImageChanged(ByVal view As AnnoView)
+        view.GetDocument().isDirty = True
+        view.RalnoLix.AnnoUISetExtent(view.BiDisp.ImageWidth, view.BiDisp.ImageHeight)
+        view.RalnoLix.AnnoUISetRecalc(True)
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' The image's last change is undone, and the annotation is moved back with a turn or flip.
+    ''' </summary>
+    Private Sub MenuEUImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEUImage.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Select Case view.BiDisp.UndoImage()
+            Case 0
+                Exit Sub
+            Case 1
+                view.RalnoLix.AnnoUIFlipHorizontal()
+            Case 2
+                view.RalnoLix.AnnoUIFlipVertical()
+            Case 4
+                view.RalnoLix.AnnoUIRotate270()
+            Case 5
+                view.RalnoLix.AnnoUIRotate180()
+            Case 6
+                view.RalnoLix.AnnoUIRotate90()
+        End Select
+        ImageChanged(view)
+    End Sub
+
+    Private Sub MenuPrinterSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPrinterSetup.Click
+        Dim dlg As New PrintDialog
+        dlg.PrinterSettings = New PrinterSettings
+        If PrinterName <> "" Then dlg.PrinterSettings.PrinterName = PrinterName
+        If dlg.ShowDialog() = DialogResult.OK Then PrinterName = dlg.PrinterSettings.PrinterName
+    End Sub
+
+    ''' <summary>
+    ''' Prints the image of the active view with its annotation, fitted to the page, on the printer
+    ''' chosen in Printer Setup (or the default one).
+    ''' </summary>
+    Private Sub MenuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPrint.Click
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        Dim document As New PrintDocument
+        document.DocumentName = view.GetDocument().szFileName
+        If PrinterName <> "" Then document.PrinterSettings.PrinterName = PrinterName
+        AddHandler document.PrintPage, Sub(s As Object, page As PrintPageEventArgs) view.BiDisp.DrawImageTo(page.Graphics, page.MarginBounds)
+        printDialog.Document = document
+        If printDialog.ShowDialog() = DialogResult.OK Then document.Print()
+    End Sub
+
+    ''' <summary>
+    ''' The help is the README that ships beside the program, opened with the system's viewer.
+    ''' </summary>
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        Dim help As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")
+        Try
+            Process.Start(New ProcessStartInfo(help) With {.UseShellExecute = True})
+        Catch ex As Exception
+            MessageBox.Show("No viewer could open the help file " & help & ":" & ControlChars.CrLf & ex.Message, "Annotation", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
+    End Sub
 
 End Class

@@ -1,0 +1,169 @@
+Imports System.Drawing
+Imports System.Text.RegularExpressions
+Imports Annotation
+
+''' <summary>
+''' The View, Image and printing jobs, each from Form1's menus and toolbar.
+''' </summary>
+Public Class ViewImageJobTests
+    Inherits MainWindowTest
+
+    Private ReadOnly red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
+    Private ReadOnly blue As Integer = Color.FromArgb(0, 0, 255).ToArgb()
+    Private ReadOnly black As Integer = Color.Black.ToArgb()
+    Private ReadOnly white As Integer = Color.White.ToArgb()
+
+    Private Sub ClickButton(ByVal bar As ToolBar, ByVal button As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
+    End Sub
+
+    <Fact>
+    Public Sub RotateTurnsImageAndAnnotationAndUndoImageTurnsThemBack()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAORect.PerformClick()
+        Drag(view, 5, 5, 15, 10)
+        mainWin.MenuIR90.PerformClick()
+        Assert.Equal(New Integer() {30, 40}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
+        Assert.True(view.GetDocument().isDirty)
+        Assert.Equal(red, Shown(view).GetPixel(20, 10).ToArgb())
+        mainWin.MenuEUImage.PerformClick()
+        Assert.Equal(New Integer() {40, 30}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(red, picture.GetPixel(5, 7).ToArgb())
+        Assert.NotEqual(red, picture.GetPixel(20, 10).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub UndoImageGoesNoDeeperThanTheUndoLevel()
+        Dim view As AnnoView = Open("two-pages.tif")
+        view.BiDisp.SetUndoLevel(1)
+        mainWin.MenuIR90.PerformClick()
+        mainWin.MenuIR90.PerformClick()
+        mainWin.MenuEUImage.PerformClick()
+        mainWin.MenuEUImage.PerformClick()
+        Assert.Equal(48, view.BiDisp.ImageWidth)
+    End Sub
+
+    <Fact>
+    Public Sub FlipAndInvertChangeTheImage()
+        Dim view As AnnoView = Open("two-pages.tif")
+        Assert.Equal(black, Shown(view).GetPixel(10, 10).ToArgb())
+        ClickButton(mainWin.ToolBar, mainWin.FlipHorButton)
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(white, picture.GetPixel(10, 10).ToArgb())
+        Assert.Equal(black, picture.GetPixel(53, 10).ToArgb())
+        mainWin.MenuIFVert.PerformClick()
+        Assert.Equal(black, Shown(view).GetPixel(53, 37).ToArgb())
+        mainWin.MenuIInvert.PerformClick()
+        picture = Shown(view)
+        Assert.Equal(white, picture.GetPixel(53, 37).ToArgb())
+        Assert.Equal(black, picture.GetPixel(10, 10).ToArgb())
+        Assert.Equal(1, view.BiDisp.ColorDepth)
+    End Sub
+
+    <Fact>
+    Public Sub DisplayModesAreCheckedOneAtATime()
+        Dim view As AnnoView = Open("picture.bmp")
+        Assert.Equal(white, Shown(view).GetPixel(100, 100).ToArgb())
+        mainWin.MenuVFittoWindow.PerformClick()
+        Assert.Equal(blue, Shown(view).GetPixel(view.BiDisp.Width \ 2, view.BiDisp.Height \ 2).ToArgb())
+        ClickButton(mainWin.ToolBar, mainWin.ShowCenterButton)
+        Dim checkedItems As Integer = 0
+        For Each item As MenuItem In New MenuItem() {mainWin.MenuVNormal, mainWin.MenuVFittoWindow, mainWin.MenuVFittoWidth, mainWin.MenuVScaleDPI, mainWin.MenuVCenter}
+            If item.Checked Then checkedItems += 1
+        Next
+        Assert.Equal(1, checkedItems)
+        Assert.True(mainWin.MenuVCenter.Checked And mainWin.ShowCenterButton.Pushed And Not mainWin.ShowWindowButton.Pushed)
+        Assert.Equal(blue, Shown(view).GetPixel(view.BiDisp.Width \ 2, view.BiDisp.Height \ 2).ToArgb())
+        Assert.Equal(white, Shown(view).GetPixel(20, 15).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub ZoomInThenZoomOutReturnsToTheFirstScale()
+        Dim view As AnnoView = Open("picture.bmp")
+        Dim first As Bitmap = Shown(view)
+        mainWin.MenuVZoomIn.PerformClick()
+        Assert.Equal(blue, Shown(view).GetPixel(40, 25).ToArgb())
+        Assert.NotEqual(blue, first.GetPixel(40, 25).ToArgb())
+        mainWin.MenuVZoomOut.PerformClick()
+        Dim last As Bitmap = Shown(view)
+        For x As Integer = 0 To 60
+            For y As Integer = 0 To 40
+                Assert.Equal(first.GetPixel(x, y), last.GetPixel(x, y))
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ZoomModeTakesTheMouseFromTheAnnotations()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAORect.PerformClick()
+        mainWin.MenuVZoom.PerformClick()
+        Assert.True(mainWin.MenuVZoom.Checked And mainWin.ZoomButton.Pushed)
+        Drag(view, 100, 100, 160, 140)
+        Assert.Equal(blue, Shown(view).GetPixel(40, 25).ToArgb())
+        Assert.NotEqual(red, Shown(view).GetPixel(160, 120).ToArgb())
+        mainWin.MenuVZoom.PerformClick()
+        Drag(view, 100, 100, 160, 140)
+        Assert.Equal(red, Shown(view).GetPixel(160, 120).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub MagnifyGlassAndRulersShowOnTheDisplay()
+        Dim view As AnnoView = Open("picture.bmp")
+        Dim plain As Bitmap = Shown(view)
+        mainWin.MenuVRulers.PerformClick()
+        Assert.True(mainWin.MenuVRulers.Checked)
+        Assert.Equal(Color.LightYellow.ToArgb(), Shown(view).GetPixel(2, 305).ToArgb())
+        mainWin.MenuVRulers.PerformClick()
+        ClickButton(mainWin.ToolBar, mainWin.MagnifyButton)
+        Assert.True(mainWin.MenuVMagnify.Checked)
+        Mouse(view, "MouseMove", MouseButtons.None, 30, 30)
+        Dim glass As Bitmap = Shown(view)
+        Assert.Equal(plain.GetPixel(30, 30), glass.GetPixel(30, 30))
+        Assert.Equal(blue, glass.GetPixel(2, 2).ToArgb())
+        Assert.Equal(white, plain.GetPixel(2, 2).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub ToolbarsShowAndHideFromBothViewMenus()
+        mainWin.MenuVToolBar1.PerformClick()
+        Assert.False(mainWin.ToolBar.Visible)
+        Assert.False(mainWin.MenuVToolBar.Checked Or mainWin.MenuVToolBar1.Checked)
+        Open("picture.bmp")
+        mainWin.MenuVAnnoToolBar.PerformClick()
+        Assert.False(mainWin.AnnoToolBar.Visible)
+        mainWin.MenuVToolBar.PerformClick()
+        Assert.True(mainWin.ToolBar.Visible And mainWin.MenuVToolBar1.Checked)
+        Assert.False(mainWin.MenuVAnnoToolBar1.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub PrintWritesOnePageToThePdfPrinter()
+        Dim printouts As String = "/tmp/annotation-printouts"
+        Dim before() As String = Directory.GetFiles(printouts, "*.pdf")
+        Dim view As AnnoView = Open("picture.bmp")
+        WhenShown("DialogForm", Sub(box) Return, DialogResult.OK)
+        ClickButton(mainWin.ToolBar, mainWin.printButton)
+        Dim printed() As String = Nothing
+        For i As Integer = 1 To 150
+            printed = Directory.GetFiles(printouts, "*.pdf").Except(before).ToArray()
+            If printed.Length > 0 Then Exit For
+            Threading.Thread.Sleep(200)
+        Next
+        Assert.Single(printed)
+        Threading.Thread.Sleep(500)
+        Dim pdf As String = System.Text.Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(printed(0)))
+        Assert.Equal(1, Regex.Matches(pdf, "/Type\s*/Page(?!s)").Count)
+    End Sub
+
+    <Fact>
+    Public Sub OnlineHelpSaysSoWhenNoViewerCanOpenIt()
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")))
+        Dim caption As String = Nothing
+        WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
+        mainWin.MenuHelp.MenuItems(0).PerformClick()
+        Assert.Equal("Annotation", caption)
+    End Sub
+
+End Class
