@@ -31,11 +31,11 @@ namespace Stubs
             }
         }
 
-        public int GetNumberOfImagesInTiffFile(string fileName)
+        public short GetNumberOfImagesInTiffFile(string fileName)
         {
             Tiff.SetErrorHandler(new QuietTiffErrors());
             using (Tiff tiff = Tiff.Open(fileName, "r"))
-                return tiff == null ? 0 : tiff.NumberOfDirectories();
+                return tiff == null ? (short)0 : tiff.NumberOfDirectories();
         }
 
         /// <summary>Replaces the file when overwrite is set; otherwise adds the image as a new last page.</summary>

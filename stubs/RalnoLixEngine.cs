@@ -864,7 +864,7 @@ namespace Stubs
             return true;
         }
 
-        /// <summary>The objects in the file join the ones there, as an undoable change.</summary>
+        /// <summary>The objects in the file take the place of the ones there, as an undoable change.</summary>
         public bool AnnoLoadFromFile(string fileName)
         {
             List<AnnoObject> loaded;
@@ -877,11 +877,19 @@ namespace Stubs
                 return Fail(LastErrorCodes.errInvalidPar);
             }
             Remember();
-            objects.AddRange(loaded);
+            objects = loaded;
             selected = null;
-            Changed(loaded.ToArray());
+            updateRect = Rectangle.Empty;
             changed = false;
             return true;
+        }
+
+        public void DeleteObjectsFromPage(short page)
+        {
+            Remember();
+            objects.RemoveAll(o => o.Page == page);
+            selected = null;
+            changed = true;
         }
 
         static int Tag(short tagID)
