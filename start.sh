@@ -1,9 +1,14 @@
 #!/usr/bin/env bash
-# Builds and starts the Annotation program (003) under Mono; under Xvfb when there is no display.
+# Builds and starts the Annotation program (003) under Mono, or with "002" first the control-based
+# program with the files named after it; under Xvfb when there is no display.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build 003_Annotation/src/Annotation.vbproj -nologo -v quiet
+project=003_Annotation/src/Annotation.vbproj
+if [ "${1:-}" = 002 ]; then project=002_Annotation/src/Annotation002.csproj; shift; fi
+dotnet build "$project" -nologo -v quiet
+program="$(dirname "$project")/bin/Debug/net48/$(basename "${project%.*}").exe"
 export MONO_IOMAP=all
-cmd=(mono 003_Annotation/src/bin/Debug/net48/Annotation.exe "$@")
+cmd=(mono "$program")
+for file in "$@"; do cmd+=("$(realpath "$file")"); done
 if [ -z "${DISPLAY:-}" ]; then cmd=(xvfb-run -a -s "-screen 0 1280x1024x24" "${cmd[@]}"); fi
 exec "${cmd[@]}"
