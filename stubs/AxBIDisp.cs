@@ -21,18 +21,22 @@ namespace AxBIDISPLib
         public _DBIDispEvents_PaintEvent(long hDC) { this.hDC = hDC; }
     }
 
-    public class _DBIDispEvents_KeyDownEvent
+    /// <summary>What the key and mouse events carry besides their own kind.</summary>
+    public class _DBIDispEvents_KeyEvent
     {
         public short keyCode;
         public short shift;
-        public _DBIDispEvents_KeyDownEvent(short keyCode, short shift) { this.keyCode = keyCode; this.shift = shift; }
+        public _DBIDispEvents_KeyEvent(short keyCode, short shift) { this.keyCode = keyCode; this.shift = shift; }
     }
 
-    public class _DBIDispEvents_KeyUpEvent
+    public class _DBIDispEvents_KeyDownEvent : _DBIDispEvents_KeyEvent
     {
-        public short keyCode;
-        public short shift;
-        public _DBIDispEvents_KeyUpEvent(short keyCode, short shift) { this.keyCode = keyCode; this.shift = shift; }
+        public _DBIDispEvents_KeyDownEvent(short keyCode, short shift) : base(keyCode, shift) { }
+    }
+
+    public class _DBIDispEvents_KeyUpEvent : _DBIDispEvents_KeyEvent
+    {
+        public _DBIDispEvents_KeyUpEvent(short keyCode, short shift) : base(keyCode, shift) { }
     }
 
     public class _DBIDispEvents_KeyPressEvent
@@ -41,25 +45,26 @@ namespace AxBIDISPLib
         public _DBIDispEvents_KeyPressEvent(short keyAscii) { this.keyAscii = keyAscii; }
     }
 
-    public class _DBIDispEvents_MouseDownEvent
+    public class _DBIDispEvents_MouseEvent
     {
         public short button;
         public short shift;
-        public _DBIDispEvents_MouseDownEvent(short button, short shift) { this.button = button; this.shift = shift; }
+        public _DBIDispEvents_MouseEvent(short button, short shift) { this.button = button; this.shift = shift; }
     }
 
-    public class _DBIDispEvents_MouseMoveEvent
+    public class _DBIDispEvents_MouseDownEvent : _DBIDispEvents_MouseEvent
     {
-        public short button;
-        public short shift;
-        public _DBIDispEvents_MouseMoveEvent(short button, short shift) { this.button = button; this.shift = shift; }
+        public _DBIDispEvents_MouseDownEvent(short button, short shift) : base(button, shift) { }
     }
 
-    public class _DBIDispEvents_MouseUpEvent
+    public class _DBIDispEvents_MouseMoveEvent : _DBIDispEvents_MouseEvent
     {
-        public short button;
-        public short shift;
-        public _DBIDispEvents_MouseUpEvent(short button, short shift) { this.button = button; this.shift = shift; }
+        public _DBIDispEvents_MouseMoveEvent(short button, short shift) : base(button, shift) { }
+    }
+
+    public class _DBIDispEvents_MouseUpEvent : _DBIDispEvents_MouseEvent
+    {
+        public _DBIDispEvents_MouseUpEvent(short button, short shift) : base(button, shift) { }
     }
 
     public delegate void _DBIDispEvents_PaintEventHandler(object sender, _DBIDispEvents_PaintEvent e);

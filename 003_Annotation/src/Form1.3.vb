@@ -120,15 +120,21 @@ Partial Public Class Form1
     Public Sub AnnoSave()
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim dlg As New SaveFileDialog
-        dlg.Filter = "Annotation Files (*.ann)|*.ann"
-        dlg.DefaultExt = ".ann"
-        If dlg.ShowDialog() = DialogResult.OK Then
-            If Not view.RalnoLix.AnnoSaveToFile(dlg.FileName) Then
-                MessageBox.Show("Error saving annotation.", "Annotation", MessageBoxButtons.OK)
-            End If
+        Dim fileName As String = AnnotationFile(New SaveFileDialog)
+        If Not fileName Is Nothing AndAlso Not view.RalnoLix.AnnoSaveToFile(fileName) Then
+            MessageBox.Show("Error saving annotation.", "Annotation", MessageBoxButtons.OK)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The .ann file the user picks in the dialog, or Nothing on cancel.
+    ''' </summary>
+    Private Function AnnotationFile(ByVal dlg As FileDialog) As String
+        dlg.Filter = "Annotation Files (*.ann)|*.ann"
+        dlg.DefaultExt = ".ann"
+        If dlg.ShowDialog() = DialogResult.OK Then Return dlg.FileName
+        Return Nothing
+    End Function
 
     Public Sub OpenFile(ByVal fileName As String)
         Dim doc As New AnnoDoc(Me)

@@ -220,10 +220,8 @@ Partial Public Class Form1
     Private Sub MenuASaveSel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuASaveSel.Click
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim dlg As New SaveFileDialog
-        dlg.Filter = "Annotation Files (*.ann)|*.ann"
-        dlg.DefaultExt = ".ann"
-        If dlg.ShowDialog() = DialogResult.OK AndAlso Not view.RalnoLix.AnnoObjSaveSelected(dlg.FileName) Then
+        Dim fileName As String = AnnotationFile(New SaveFileDialog)
+        If Not fileName Is Nothing AndAlso Not view.RalnoLix.AnnoObjSaveSelected(fileName) Then
             MessageBox.Show("No annotation object is selected.", "Annotation", MessageBoxButtons.OK)
         End If
     End Sub
@@ -231,14 +229,12 @@ Partial Public Class Form1
     Private Sub MenuALoad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuALoad.Click
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim dlg As New OpenFileDialog
-        dlg.Filter = "Annotation Files (*.ann)|*.ann"
-        If dlg.ShowDialog() = DialogResult.OK Then
-            If Not view.RalnoLix.AnnoLoadFromFile(dlg.FileName) Then
-                MessageBox.Show("Error loading annotation.", "Annotation", MessageBoxButtons.OK)
-            End If
-            view.BiDisp.UpdateControl(0, 0, 0, 0)
+        Dim fileName As String = AnnotationFile(New OpenFileDialog)
+        If fileName Is Nothing Then Exit Sub
+        If Not view.RalnoLix.AnnoLoadFromFile(fileName) Then
+            MessageBox.Show("Error loading annotation.", "Annotation", MessageBoxButtons.OK)
         End If
+        view.BiDisp.UpdateControl(0, 0, 0, 0)
     End Sub
 
     ''' <summary>

@@ -7,29 +7,10 @@ Imports Annotation
 Public Class AnnotationJobTests
     Inherits MainWindowTest
 
-    Private ReadOnly red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
-    Private ReadOnly blue As Integer = Color.FromArgb(0, 0, 255).ToArgb()
-    Private ReadOnly white As Integer = Color.White.ToArgb()
-
     Private Function DrawRectangle(ByVal view As AnnoView) As AnnoView
         mainWin.MenuAORect.PerformClick()
         Drag(view, 100, 100, 160, 140)
         Return view
-    End Function
-
-    ''' <summary>
-    ''' Pixels of the colour in the area; Nothing counts every pixel that is not white (text is
-    ''' drawn smoothed).
-    ''' </summary>
-    Private Function CountOf(ByVal picture As Bitmap, ByVal argb As Integer?, ByVal area As Rectangle) As Integer
-        Dim n As Integer = 0
-        For x As Integer = area.Left To area.Right - 1
-            For y As Integer = area.Top To area.Bottom - 1
-                Dim pixel As Integer = picture.GetPixel(x, y).ToArgb()
-                If If(argb.HasValue, pixel = argb.Value, pixel <> white) Then n += 1
-            Next
-        Next
-        Return n
     End Function
 
     <Fact>
@@ -70,8 +51,7 @@ Public Class AnnotationJobTests
     Public Sub TypedCharactersReachTheTextObject()
         Dim view As AnnoView = Open("picture.bmp")
         mainWin.MenuAOText.PerformClick()
-        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
-        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Click(view, 100, 100)
         Dim box As New Rectangle(100, 100, 120, 40)
         Dim frame As Integer = CountOf(Shown(view), Nothing, box)
         Type(view, "WWW")
@@ -115,8 +95,7 @@ Public Class AnnotationJobTests
     Public Sub TextAlignmentMovesTheTextInItsBox()
         Dim view As AnnoView = Open("picture.bmp")
         mainWin.MenuAOText.PerformClick()
-        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
-        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Click(view, 100, 100)
         Type(view, "W")
         mainWin.MenuATLeft.PerformClick()
         Assert.True(CountOf(Shown(view), Nothing, New Rectangle(100, 100, 30, 40)) > 0)
@@ -131,11 +110,9 @@ Public Class AnnotationJobTests
     Public Sub FontAndColourDialogsChangeTheSelectedObject()
         Dim view As AnnoView = Open("picture.bmp")
         mainWin.MenuAONote.PerformClick()
-        Mouse(view, "MouseDown", MouseButtons.Left, 100, 100)
-        Mouse(view, "MouseUp", MouseButtons.Left, 100, 100)
+        Click(view, 100, 100)
         Type(view, "WW")
         Dim box As New Rectangle(100, 100, 120, 40)
-        Dim black As Integer = Color.Black.ToArgb()
         Dim small As Integer = CountOf(Shown(view), black, box)
         WhenShown("DialogForm", Sub(dlg) CType(CommonDialogOf(dlg), FontDialog).Font = New Font("Arial", 18, FontStyle.Bold), DialogResult.OK)
         mainWin.MenuAFont.PerformClick()
@@ -252,9 +229,8 @@ Public Class AnnotationJobTests
     <Fact>
     Public Sub AnnotationToolbarButtonsDoWhatTheirMenuItemsDo()
         Dim view As AnnoView = Open("picture.bmp")
-        Dim click As Reflection.MethodInfo = GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        click.Invoke(mainWin.AnnoToolBar, New Object() {New ToolBarButtonClickEventArgs(mainWin.AGreenButton)})
-        click.Invoke(mainWin.AnnoToolBar, New Object() {New ToolBarButtonClickEventArgs(mainWin.AEllipseButton)})
+        ClickButton(mainWin.AnnoToolBar, mainWin.AGreenButton)
+        ClickButton(mainWin.AnnoToolBar, mainWin.AEllipseButton)
         Assert.True(mainWin.MenuAOEllipse.Checked)
         Assert.True(mainWin.AEllipseButton.Pushed)
         Assert.True(mainWin.MenuALGreen.Checked)
@@ -269,7 +245,6 @@ Public Class AnnotationJobTests
         mainWin.MenuAOStamp.PerformClick()
         Assert.True(mainWin.MenuAOStamp.Checked)
         Drag(view, 100, 100, 164, 148)
-        Dim black As Integer = Color.Black.ToArgb()
         Dim picture As Bitmap = Shown(view)
         Assert.Equal(black, picture.GetPixel(110, 110).ToArgb())
         Assert.Equal(white, picture.GetPixel(120, 110).ToArgb())

@@ -10,6 +10,10 @@ Public MustInherit Class MainWindowTest
     Implements IDisposable
 
     Protected ReadOnly mainWin As New Form1
+    Protected ReadOnly red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
+    Protected ReadOnly blue As Integer = Color.FromArgb(0, 0, 255).ToArgb()
+    Protected ReadOnly black As Integer = Color.Black.ToArgb()
+    Protected ReadOnly white As Integer = Color.White.ToArgb()
     Protected ReadOnly dataDir As String = Path.Combine(Path.GetDirectoryName(GetType(MainWindowTest).Assembly.Location), "data")
 
     Public Sub New()
@@ -79,6 +83,15 @@ Public MustInherit Class MainWindowTest
         End If
     End Sub
 
+    Protected Sub Click(ByVal view As AnnoView, ByVal x As Integer, ByVal y As Integer)
+        Mouse(view, "MouseDown", MouseButtons.Left, x, y)
+        Mouse(view, "MouseUp", MouseButtons.Left, x, y)
+    End Sub
+
+    Protected Sub ClickButton(ByVal bar As ToolBar, ByVal button As ToolBarButton)
+        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
+    End Sub
+
     Protected Sub Drag(ByVal view As AnnoView, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         Mouse(view, "MouseDown", MouseButtons.Left, x1, y1)
         Mouse(view, "MouseMove", MouseButtons.Left, (x1 + x2) \ 2, (y1 + y2) \ 2)
@@ -100,6 +113,21 @@ Public MustInherit Class MainWindowTest
         Dim picture As New Bitmap(view.BiDisp.Width, view.BiDisp.Height)
         view.BiDisp.DrawToBitmap(picture, New Rectangle(0, 0, picture.Width, picture.Height))
         Return picture
+    End Function
+
+    ''' <summary>
+    ''' Pixels of the colour in the area; Nothing counts every pixel that is not white (text is
+    ''' drawn smoothed).
+    ''' </summary>
+    Protected Function CountOf(ByVal picture As Bitmap, ByVal argb As Integer?, ByVal area As Rectangle) As Integer
+        Dim n As Integer = 0
+        For x As Integer = area.Left To area.Right - 1
+            For y As Integer = area.Top To area.Bottom - 1
+                Dim pixel As Integer = picture.GetPixel(x, y).ToArgb()
+                If If(argb.HasValue, pixel = argb.Value, pixel <> white) Then n += 1
+            Next
+        Next
+        Return n
     End Function
 
 End Class

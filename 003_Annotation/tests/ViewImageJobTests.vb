@@ -8,15 +8,6 @@ Imports Annotation
 Public Class ViewImageJobTests
     Inherits MainWindowTest
 
-    Private ReadOnly red As Integer = Color.FromArgb(255, 0, 0).ToArgb()
-    Private ReadOnly blue As Integer = Color.FromArgb(0, 0, 255).ToArgb()
-    Private ReadOnly black As Integer = Color.Black.ToArgb()
-    Private ReadOnly white As Integer = Color.White.ToArgb()
-
-    Private Sub ClickButton(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
-    End Sub
-
     <Fact>
     Public Sub RotateTurnsImageAndAnnotationAndUndoImageTurnsThemBack()
         Dim view As AnnoView = Open("picture.bmp")
