@@ -1,9 +1,10 @@
 ''' <summary>
-''' Shows the items of a custom pop-up menu; the one selected is edited, and on OK its settings
-''' are left in m_iSelectedItem, m_szMenuItemText, m_bDisabled, m_bChecked and m_iReturnValue.
+''' Shows the items of a custom pop-up menu above the fields of FormAddCustomMenu; the item chosen
+''' in the list is edited, and on OK its settings are left in m_iSelectedItem, m_szMenuItemText,
+''' m_bDisabled, m_bChecked and m_iReturnValue.
 ''' </summary>
-Partial Public Class FormModifyCustomMenu
-    Inherits System.Windows.Forms.Form
+Public Class FormModifyCustomMenu
+    Inherits FormAddCustomMenu
 
     Public Structure CustomMenuItem
         Public ReturnValue As Integer
@@ -15,14 +16,21 @@ Partial Public Class FormModifyCustomMenu
     Public m_Items() As CustomMenuItem
     Public m_iItemsCount As Integer
     Public m_iSelectedItem As Integer
-    Public m_szMenuItemText As String
-    Public m_bDisabled As Boolean
-    Public m_bChecked As Boolean
-    Public m_iReturnValue As Integer
+    Friend WithEvents listItems As New System.Windows.Forms.ListBox
 
     Public Sub New()
         MyBase.New()
-        InitializeComponent()
+        Dim field As Control
+        For Each field In Controls
+            field.Top += 96
+        Next
+        listItems.Location = New System.Drawing.Point(8, 8)
+        listItems.Size = New System.Drawing.Size(256, 82)
+        Controls.Add(listItems)
+        buttonNext.Visible = False
+        ClientSize = New System.Drawing.Size(272, 224)
+        Name = "FormModifyCustomMenu"
+        Text = "Modify Custom Menu"
     End Sub
 
     Private Sub FormModifyCustomMenu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -40,14 +48,7 @@ Partial Public Class FormModifyCustomMenu
         numReturnValue.Value = Math.Max(Math.Min(item.ReturnValue, numReturnValue.Maximum), numReturnValue.Minimum)
         checkDisabled.Checked = Not item.Enabled
         checkChecked.Checked = item.Checked
-    End Sub
-
-    Private Sub buttonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles buttonOK.Click
         m_iSelectedItem = listItems.SelectedIndex
-        m_szMenuItemText = textName.Text
-        m_bDisabled = checkDisabled.Checked
-        m_bChecked = checkChecked.Checked
-        m_iReturnValue = CType(numReturnValue.Value, Integer)
     End Sub
 
 End Class
