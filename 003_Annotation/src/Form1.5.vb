@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -121,28 +119,6 @@ Partial Public Class Form1
                 view.RalnoLix.AnnoUIRotate90()
         End Select
         ImageChanged(view)
-    End Sub
-
-    Private Sub MenuPrinterSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPrinterSetup.Click
-        Dim dlg As New PrintDialog
-        dlg.PrinterSettings = New PrinterSettings
-        If PrinterName <> "" Then dlg.PrinterSettings.PrinterName = PrinterName
-        If dlg.ShowDialog() = DialogResult.OK Then PrinterName = dlg.PrinterSettings.PrinterName
-    End Sub
-
-    ''' <summary>
-    ''' Prints the image of the active view with its annotation, fitted to the page, on the printer
-    ''' chosen in Printer Setup (or the default one).
-    ''' </summary>
-    Private Sub MenuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuPrint.Click
-        Dim view As AnnoView = ActiveMdiChild
-        If view Is Nothing Then Exit Sub
-        Dim document As New PrintDocument
-        document.DocumentName = view.GetDocument().szFileName
-        If PrinterName <> "" Then document.PrinterSettings.PrinterName = PrinterName
-        AddHandler document.PrintPage, Sub(s As Object, page As PrintPageEventArgs) view.BiDisp.DrawImageTo(page.Graphics, page.MarginBounds)
-        printDialog.Document = document
-        If printDialog.ShowDialog() = DialogResult.OK Then document.Print()
     End Sub
 
     ''' <summary>

@@ -1,6 +1,3 @@
-Imports System.Drawing
-Imports Annotation
-
 ''' <summary>
 ''' The Annotation menu's jobs, each from Form1's menu and the mouse and keys on a view's display.
 ''' </summary>

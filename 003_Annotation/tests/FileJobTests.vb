@@ -1,5 +1,3 @@
-Imports Annotation
-
 ''' <summary>
 ''' The file jobs of the main window, each through Form1 as a user's menu choice reaches it.
 ''' </summary>

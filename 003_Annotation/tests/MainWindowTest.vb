@@ -1,6 +1,4 @@
-Imports System.Drawing
 Imports System.Reflection
-Imports Annotation
 
 ''' <summary>
 ''' The main window as the program starts it, and a user's hands on it: menus, the mouse and keys

@@ -1,6 +1,4 @@
-Imports System.Drawing
 Imports System.Text.RegularExpressions
-Imports Annotation
 
 ''' <summary>
 ''' The View, Image and printing jobs, each from Form1's menus and toolbar.
