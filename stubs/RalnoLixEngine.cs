@@ -101,11 +101,6 @@ namespace Stubs
             selected = null;
         }
 
-        public int GetCurrentPage()
-        {
-            return page;
-        }
-
         public void AnnoUIEnableUI(bool flag)
         {
             enableUI = flag;
@@ -138,11 +133,6 @@ namespace Stubs
             userMode = mode;
             selected = null;
             return true;
-        }
-
-        public short AnnoUIGetUserMode()
-        {
-            return userMode;
         }
 
         public int GetLastAnnoError()
@@ -220,11 +210,6 @@ namespace Stubs
             undoLevel = level;
             while (undo.Count > undoLevel) undo.RemoveAt(0);
             return true;
-        }
-
-        public short GetUndoLevel()
-        {
-            return undoLevel;
         }
 
         public bool AnnoUIUndo()
@@ -318,11 +303,6 @@ namespace Stubs
             settings.RubberStamp = rubberStampType;
             settings.Type = (short)ObjectType.aotRubberStamp;
             return true;
-        }
-
-        public short AnnoUIGetRubberStamp()
-        {
-            return settings.RubberStamp;
         }
 
         /// <summary>
@@ -515,13 +495,6 @@ namespace Stubs
             Apply(o => o.Color = red | (green << 8) | (blue << 16));
         }
 
-        public bool AnnoUIGetRGBColorComponents(ref int red, ref int green, ref int blue)
-        {
-            int rgb = (selected ?? settings).Color;
-            red = rgb & 0xFF; green = (rgb >> 8) & 0xFF; blue = (rgb >> 16) & 0xFF;
-            return true;
-        }
-
         public bool AnnoUISetNoteTextColor(short red, short green, short blue)
         {
             return Apply(o => o.NoteTextColor = (red & 0xFF) | ((green & 0xFF) << 8) | ((blue & 0xFF) << 16));
@@ -544,29 +517,14 @@ namespace Stubs
             return Apply(o => o.LineType = type);
         }
 
-        public short AnnoUIGetLineType()
-        {
-            return (selected ?? settings).LineType;
-        }
-
         public bool AnnoUISetTextAlign(int align)
         {
             return Apply(o => o.HAlign = align);
         }
 
-        public int AnnoUIGetTextAlign()
-        {
-            return (selected ?? settings).HAlign;
-        }
-
         public bool AnnoUISetTextVAlign(int lVAlign)
         {
             return Apply(o => o.VAlign = lVAlign);
-        }
-
-        public int AnnoUIGetTextVAlign()
-        {
-            return (selected ?? settings).VAlign;
         }
 
         public void AnnoObjSetFont(int height, int width, int escapement, int orientation, int weight, bool italic, bool underline, bool strikeOut,
@@ -577,11 +535,6 @@ namespace Stubs
                 o.FontHeight = height; o.FontWeight = weight; o.FontName = faceName;
                 o.Italic = italic; o.Underline = underline; o.StrikeOut = strikeOut;
             });
-        }
-
-        public string AnnoObjGetFontFaceName()
-        {
-            return (selected ?? settings).FontName;
         }
 
         bool RotateSelected(int quarters)
