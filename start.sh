@@ -1,10 +1,14 @@
 #!/usr/bin/env bash
 # Builds and starts the Annotation program (003) under Mono, or with "002" first the control-based
-# program with the files named after it; under Xvfb when there is no display.
+# program, with "001" first the DLL-based one, with the files named after it; under Xvfb when there is
+# no display.
 set -euo pipefail
 cd "$(dirname "$0")"
 project=003_Annotation/src/Annotation.vbproj
-if [ "${1:-}" = 002 ]; then project=002_Annotation/src/Annotation002.csproj; shift; fi
+case "${1:-}" in
+  002) project=002_Annotation/src/Annotation002.csproj; shift ;;
+  001) project=001_Annotation/src/Annotation001.csproj; shift ;;
+esac
 dotnet build "$project" -nologo -v quiet
 program="$(dirname "$project")/bin/Debug/net48/$(basename "${project%.*}").exe"
 export MONO_IOMAP=all

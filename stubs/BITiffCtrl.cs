@@ -240,24 +240,24 @@ namespace Stubs
             return File.Exists(fileName) ? Tiff.Open(fileName, mode) : null;
         }
 
-        /// <summary>The bytes kept in the private tag of the first page; false when there are none.</summary>
-        internal static bool ReadTag(string fileName, int tag, out byte[] data)
+        /// <summary>The bytes kept in the private tag of the page (the first by default); false when there are none.</summary>
+        internal static bool ReadTag(string fileName, int tag, out byte[] data, short page = 0)
         {
             data = null;
             using (Tiff tiff = OpenWithTag(fileName, "r", tag))
             {
-                FieldValue[] value = tiff == null ? null : tiff.GetField((TiffTag)tag);
+                FieldValue[] value = tiff == null || !tiff.SetDirectory(page) ? null : tiff.GetField((TiffTag)tag);
                 if (value == null) return false;
                 data = value[1].GetBytes();
                 return true;
             }
         }
 
-        internal static bool WriteTag(string fileName, int tag, byte[] data)
+        internal static bool WriteTag(string fileName, int tag, byte[] data, short page = 0)
         {
             using (Tiff tiff = OpenWithTag(fileName, "r+", tag))
             {
-                if (tiff == null) return false;
+                if (tiff == null || !tiff.SetDirectory(page)) return false;
                 tiff.SetField((TiffTag)tag, data.Length, data);
                 return tiff.RewriteDirectory();
             }
