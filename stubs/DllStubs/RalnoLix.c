@@ -121,28 +121,36 @@ static int HitTest(ANNO *a, POINT p)
     return -1;
 }
 
+static void DropOldest(ANNO *a)
+{
+    FreeObjs(a->undo[0].objs, a->undo[0].count);
+    memmove(a->undo, a->undo + 1, --a->undoCount * sizeof(SNAPSHOT));
+}
+
 /* Keeps the objects as they are, for AnnoUIUndo; the oldest goes beyond the undo level. */
 static void Remember(ANNO *a)
 {
     if (a->undoLevel == 0) return;
-    if (a->undoCount == a->undoLevel)
-    {
-        FreeObjs(a->undo[0].objs, a->undo[0].count);
-        memmove(a->undo, a->undo + 1, --a->undoCount * sizeof(SNAPSHOT));
-    }
+    if (a->undoCount == a->undoLevel) DropOldest(a);
     SNAPSHOT *s = &a->undo[a->undoCount++];
     s->count = a->count;
     s->objs = malloc((a->count + 1) * sizeof(OBJ));
     for (int i = 0; i < a->count; i++) s->objs[i] = Copy(&a->objs[i]);
 }
 
-/* Marks the layer changed and the object's place (with its place before) to be painted again. */
-static void Touch(ANNO *a, OBJ *o, RECT before)
+static RECT Bounds(OBJ *o)
 {
-    a->changed = 1;
+    RECT r = { 0, 0, 0, 0 };
+    if (o) { r.left = o->d.x; r.top = o->d.y; r.right = o->d.x + o->d.w; r.bottom = o->d.y + o->d.h; }
+    return r;
+}
+
+/* The object's place, with its place before, is to be painted again. */
+static void Repaint(ANNO *a, OBJ *o, RECT before)
+{
     a->update = before;
     if (!o) return;
-    RECT r = { o->d.x, o->d.y, o->d.x + o->d.w, o->d.y + o->d.h };
+    RECT r = Bounds(o);
     if (before.right <= before.left) a->update = r;
     else
     {
@@ -153,11 +161,19 @@ static void Touch(ANNO *a, OBJ *o, RECT before)
     }
 }
 
-static RECT Bounds(OBJ *o)
+/* Marks the layer changed and repaints the object. */
+static void Touch(ANNO *a, OBJ *o, RECT before)
 {
-    RECT r = { 0, 0, 0, 0 };
-    if (o) { r.left = o->d.x; r.top = o->d.y; r.right = o->d.x + o->d.w; r.bottom = o->d.y + o->d.h; }
-    return r;
+    a->changed = 1;
+    Repaint(a, o, before);
+}
+
+/* Selects the object (none for -1), which changes nothing to save. */
+static void Select(ANNO *a, int i)
+{
+    RECT before = Bounds(Selected(a));
+    a->selected = i;
+    Repaint(a, Selected(a), before);
 }
 
 /* The change (to OBJDATA *d) goes to the settings, and to the selected object, undoably. */
@@ -247,17 +263,14 @@ BOOL AnnoUIOnLButtonDown(ANNO *a, void *hDC, unsigned flags, POINT p)
     a->moved = 0;
     if (a->newObj == 0)
     {
-        int changed = a->changed;
-        a->selected = hit;
+        Select(a, hit);
         a->state = hit >= 0 ? MOVING : IDLE;
-        Touch(a, Selected(a), before);
-        a->changed = changed;
         return 1;
     }
     Remember(a);
     OBJ o = { a->settings, NULL, NULL };
     o.d.type = a->newObj; o.d.page = a->page; o.d.layer = a->layer;
-    o.d.x = p.x; o.d.y = p.y; o.d.w = o.d.h = 0; o.d.textLength = 0; o.d.angle = 0;
+    o.d.x = p.x; o.d.y = p.y;
     if (o.d.type == A_DATETIME && o.d.dateTime.wYear == 0)
     {
         time_t now = time(NULL);
@@ -326,11 +339,7 @@ BOOL AnnoUIOnLButtonDblClk(void *hDC, ANNO *a, unsigned flags, POINT p)
 
 BOOL AnnoUIOnRButtonDown(ANNO *a, void *hDC, unsigned flags, POINT p)
 {
-    RECT before = Bounds(Selected(a));
-    int changed = a->changed;
-    a->selected = a->userMode == 2 ? -1 : HitTest(a, p);
-    Touch(a, Selected(a), before);
-    a->changed = changed;
+    Select(a, a->userMode == 2 ? -1 : HitTest(a, p));
     return a->selected >= 0;
 }
 
@@ -707,11 +716,7 @@ int GetUndoSize(ANNO *a) { return a->undoCount; }
 
 BOOL SetUndoLevel(ANNO *a, uint8_t level)
 {
-    while (a->undoCount > level)
-    {
-        FreeObjs(a->undo[0].objs, a->undo[0].count);
-        memmove(a->undo, a->undo + 1, --a->undoCount * sizeof(SNAPSHOT));
-    }
+    while (a->undoCount > level) DropOldest(a);
     a->undoLevel = level;
     return 1;
 }
