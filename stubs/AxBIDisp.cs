@@ -113,7 +113,7 @@ namespace AxBIDISPLib
         public int ViewMode
         {
             get { return viewMode; }
-            set { viewMode = value; Invalidate(); }
+            set { viewMode = value; scale = 1; Invalidate(); }
         }
         public bool Mapping { get; set; }
         public int MouseX { get; private set; }

@@ -55,27 +55,36 @@ namespace Stubs
         /// <summary>CALS type 1: sixteen 128-byte header records, then the CCITT G4 coded image.</summary>
         public long LoadCALS(string fileName, bool flag)
         {
-            byte[] file = File.ReadAllBytes(fileName);
-            if (file.Length <= 2048) { lastError = 1; return 0; }
-            int width = 0, height = 0, dpi = 200;
-            for (int record = 0; record < 16; record++)
+            try
             {
-                string line = Encoding.ASCII.GetString(file, record * 128, 128).Trim();
-                string[] parts = line.Split(new[] { ':' }, 2);
-                if (parts.Length < 2) continue;
-                string[] values = parts[1].Split(',');
-                if (parts[0] == "rpelcnt") { width = int.Parse(values[0]); height = int.Parse(values[1]); }
-                if (parts[0] == "rdensty") dpi = int.Parse(values[0]);
+                byte[] file = File.ReadAllBytes(fileName);
+                if (file.Length <= 2048) { lastError = 1; return 0; }
+                int width = 0, height = 0, dpi = 200;
+                for (int record = 0; record < 16; record++)
+                {
+                    string line = Encoding.ASCII.GetString(file, record * 128, 128).Trim();
+                    string[] parts = line.Split(new[] { ':' }, 2);
+                    if (parts.Length < 2) continue;
+                    string[] values = parts[1].Split(',');
+                    if (parts[0] == "rpelcnt") { width = int.Parse(values[0]); height = int.Parse(values[1]); }
+                    if (parts[0] == "rdensty") dpi = int.Parse(values[0]);
+                }
+                if (width <= 0 || height <= 0) { lastError = 1; return 0; }
+                MemoryStream stream = new MemoryStream();
+                using (Tiff tiff = Tiff.ClientOpen("cals", "w", stream, new TiffStream()))
+                {
+                    SetBilevelFields(tiff, width, height, dpi);
+                    tiff.WriteRawStrip(0, file, 2048, file.Length - 2048);
+                }
+                using (Tiff tiff = Tiff.ClientOpen("cals", "r", new MemoryStream(stream.ToArray()), new TiffStream()))
+                    return HandleTable.Add(ReadPage(tiff));
             }
-            if (width <= 0 || height <= 0) { lastError = 1; return 0; }
-            MemoryStream stream = new MemoryStream();
-            using (Tiff tiff = Tiff.ClientOpen("cals", "w", stream, new TiffStream()))
+            catch (Exception)
             {
-                SetBilevelFields(tiff, width, height, dpi);
-                tiff.WriteRawStrip(0, file, 2048, file.Length - 2048);
+                // a missing file, or a header or image that cannot be read
+                lastError = 1;
+                return 0;
             }
-            using (Tiff tiff = Tiff.ClientOpen("cals", "r", new MemoryStream(stream.ToArray()), new TiffStream()))
-                return HandleTable.Add(ReadPage(tiff));
         }
 
         public bool SaveCALS(string fileName, long hDib, int orientation, int rotation, bool flag)
@@ -171,8 +180,9 @@ namespace Stubs
                 }
                 image.UnlockBits(data);
             }
-            if (xres != null && yres != null)
-                image.SetResolution(xres[0].ToFloat(), yres[0].ToFloat());
+            // a page that names no resolution is taken as 96 DPI
+            float dpiX = xres == null ? 0 : xres[0].ToFloat(), dpiY = yres == null ? 0 : yres[0].ToFloat();
+            image.SetResolution(dpiX > 0 ? dpiX : 96, dpiY > 0 ? dpiY : 96);
             return image;
         }
 

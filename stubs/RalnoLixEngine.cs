@@ -563,13 +563,21 @@ namespace Stubs
 
         // ---- the image turned or flipped under the objects of the page ----
 
-        /// <summary>Moves the page's objects as the image moves; the extent is the image's before.</summary>
+        /// <summary>
+        /// Moves the page's objects as the image moves, and so the objects as each undo step keeps
+        /// them; the extent is the image's before.
+        /// </summary>
         void FollowImage(Func<Point, Point> move, int quarters)
         {
-            foreach (AnnoObject o in objects.FindAll(o => o.Page == page))
+            for (int step = -1; step < undo.Count; step++)
             {
-                for (int i = 0; i < o.Points.Count; i++) o.Points[i] = move(o.Points[i]);
-                o.Rotation = (o.Rotation + 90 * quarters) % 360;
+                List<AnnoObject> list = step < 0 ? objects : Load(undo[step]);
+                foreach (AnnoObject o in list.FindAll(o => o.Page == page))
+                {
+                    for (int i = 0; i < o.Points.Count; i++) o.Points[i] = move(o.Points[i]);
+                    o.Rotation = (o.Rotation + 90 * quarters) % 360;
+                }
+                if (step >= 0) undo[step] = Save(list);
             }
             changed = true;
         }

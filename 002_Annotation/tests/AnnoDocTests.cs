@@ -116,7 +116,7 @@ namespace Annotation002.Tests
         }
 
         [Fact]
-        public void BrokenPdfAndUnknownFileTakeTheirErrorPaths()
+        public void BrokenPdfUnknownFileAndMissingCalsTakeTheirErrorPaths()
         {
             Func<string> caption = AnswerMessageBox();
             AnnoDoc pdf = Open("broken.pdf");
@@ -125,10 +125,13 @@ namespace Annotation002.Tests
             Assert.Equal((int)ImageType.BADFILE, pdf.CurrentView.m_ImageType);
             string text = Path.Combine(Path.GetTempPath(), "annotation002-notes.txt");
             File.WriteAllText(text, "not an image");
-            caption = AnswerMessageBox();
-            AnnoDoc unknown = Open(text);
-            Assert.Equal("Annotation", caption());
-            Assert.Equal((int)ImageType.BADFILE, unknown.CurrentView.m_ImageType);
+            foreach (string fileName in new[] { text, Path.Combine(dataDir, "missing.cal") })
+            {
+                caption = AnswerMessageBox();
+                AnnoDoc unknown = Open(fileName);
+                Assert.Equal("Annotation", caption());
+                Assert.Equal((int)ImageType.BADFILE, unknown.CurrentView.m_ImageType);
+            }
             Assert.Empty(mainWin.MdiChildren);
         }
     }

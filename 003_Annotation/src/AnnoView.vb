@@ -168,7 +168,6 @@ Public Class AnnoView
                     If Ret = DialogResult.OK Then
                         SaveAs(SaveFileDialog1.FileName, SaveFileDialog1.FilterIndex)
                         myDoc.viewList.Remove(Me)
-                        Me.MdiParent = Nothing
                         Exit Sub
                     ElseIf Ret = DialogResult.Cancel Then
                         e.Cancel = True

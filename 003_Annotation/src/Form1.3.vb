@@ -106,6 +106,32 @@ Partial Public Class Form1
         Next
     End Sub
 
+    ''' <summary>
+    ''' Under Mono a maximized view shows a copy of the main menu, with the view's icon in front,
+    ''' and a click there hands on the copy's item: this is the item of MainMenu1 that it copies.
+    ''' </summary>
+    Private Function MainMenuItem(ByVal item As MenuItem) As MenuItem
+        If item.GetMainMenu() Is MainMenu1 Then Return item
+        If TypeOf item.Parent Is MenuItem Then Return MainMenuItem(item.Parent).MenuItems(item.Index)
+        Return MainMenu1.MenuItems(item.Index - 1)
+    End Function
+
+    ''' <summary>
+    ''' A menu that opens, the copy's too, shows the checks and states of MainMenu1's items.
+    ''' </summary>
+    Private Sub Menu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFile.Popup, MenuItemEdit.Popup, MenuViewImage.Popup, MenuImage.Popup, MenuAnnotation.Popup
+        ShowItemStates(sender, MainMenuItem(sender))
+    End Sub
+
+    Private Sub ShowItemStates(ByVal copy As MenuItem, ByVal item As MenuItem)
+        Dim i As Integer
+        For i = 0 To item.MenuItems.Count - 1
+            copy.MenuItems(i).Checked = item.MenuItems(i).Checked
+            copy.MenuItems(i).Enabled = item.MenuItems(i).Enabled
+            ShowItemStates(copy.MenuItems(i), item.MenuItems(i))
+        Next
+    End Sub
+
     Public Sub SetUserMode(ByVal mode As Short)
         UsrAnnoMode = mode
         Dim view As AnnoView = ActiveMdiChild

@@ -21,6 +21,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuAObject_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAOWhiteout.Click, MenuAONote.Click, MenuAOHighlight.Click, MenuAOLine.Click, MenuAORect.Click, MenuAOEllipse.Click, MenuAORoundedrect.Click, MenuAOText.Click, MenuAOFreehand.Click, MenuAOVoice.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         Dim items() As MenuItem = {MenuAOSelect, MenuAOWhiteout, MenuAONote, MenuAOStamp, MenuAOHighlight, MenuAOLine, MenuAORect, MenuAOEllipse, MenuAORoundedrect, MenuAOText, MenuAOFreehand, MenuAOMetaFile, MenuAORubberStamp, MenuAOVoice}
@@ -58,6 +59,7 @@ Partial Public Class Form1
     ''' The 28 kinds, in SyneVel.RubberStyle order from rubApproved = 1.
     ''' </summary>
     Private Sub MenuRubberStamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuRApproved.Click, MenuRAssigned.Click, MenuRChecked.Click, MenuRCopy.Click, MenuRDraft.Click, MenuRExtended.Click, MenuRFax.Click, MenuRFaxed.Click, MenuRImportant.Click, MenuRInvoice.Click, MenuRNotice.Click, MenuROfficial.Click, MenuROnfile.Click, MenuRPaid.Click, MenuRPassed.Click, MenuRPending.Click, MenuRProcessed.Click, MenuRReceived.Click, MenuRRejected.Click, MenuRRelease.Click, MenuRSent.Click, MenuRShipped.Click, MenuRTopSecret.Click, MenuRUrgent.Click, MenuRVoid.Click, MenuRSecret.Click, MenuRConfidential.Click, MenuRClient.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         Dim items() As MenuItem = {MenuRApproved, MenuRAssigned, MenuRChecked, MenuRCopy, MenuRDraft, MenuRExtended, MenuRFax, MenuRFaxed, MenuRImportant, MenuRInvoice, MenuRNotice, MenuROfficial, MenuROnfile, MenuRPaid, MenuRPassed, MenuRPending, MenuRProcessed, MenuRReceived, MenuRRejected, MenuRRelease, MenuRSent, MenuRShipped, MenuRTopSecret, MenuRUrgent, MenuRVoid, MenuRSecret, MenuRConfidential, MenuRClient}
@@ -71,6 +73,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuARotate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAR90.Click, MenuAR180.Click, MenuAR270.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuAR90 Then
@@ -84,6 +87,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuAColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuALBlack.Click, MenuALDarkGray.Click, MenuALBlue.Click, MenuALRed.Click, MenuALPurple.Click, MenuALGreen.Click, MenuALCyan.Click, MenuALYellow.Click, MenuALLightGray.Click, MenuALWhite.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         view.SetColor(Array.IndexOf(ColorItems(), sender))
@@ -114,6 +118,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuALineType_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuALLine.Click, MenuALArrow.Click, MenuALFilledArrow.Click, MenuALDoubleArrow.Click, MenuALDoubleFilledArrow.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         Dim items() As MenuItem = {MenuALLine, MenuALArrow, MenuALFilledArrow, MenuALDoubleArrow, MenuALDoubleFilledArrow}
@@ -126,6 +131,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuATextAlignment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuATCenter.Click, MenuATCenterVer.Click, MenuATLeft.Click, MenuATRight.Click, MenuATTop.Click, MenuATBottom.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuATCenter Then
@@ -178,6 +184,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuAEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAECopy.Click, MenuAEPaste.Click, MenuAECut.Click, MenuEUAnnotation.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuAECopy Then
@@ -253,6 +260,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub menuACustomMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuACreateCustomMenu.Click, menuAModifyCustomMenu.Click, menuADeleteCustomMenu.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is menuACreateCustomMenu Then

@@ -6,36 +6,58 @@ Partial Public Class Form1
     ''' image's geometry changes, the annotation follows it.
     ''' </summary>
     Private Sub MenuViewMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVNormal.Click, MenuVFittoWindow.Click, MenuVFittoWidth.Click, MenuVScaleDPI.Click, MenuVCenter.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim items() As MenuItem = {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}
-        Dim buttons() As ToolBarButton = {ShowNormalButton, ShowWindowButton, ShowWidthButton, ShowDPIButton, ShowCenterButton}
-        view.BiDisp.ViewMode = Array.IndexOf(items, sender)
-        Dim i As Integer
-        For i = 0 To items.Length - 1
-            items(i).Checked = items(i) Is sender
-            buttons(i).Pushed = items(i) Is sender
-        Next
+        view.BiDisp.ViewMode = Array.IndexOf(New MenuItem() {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}, sender)
+        ShowViewChecks(view)
         view.RalnoLix.AnnoUISetRecalc(True)
         view.BiDisp.UpdateControl(0, 0, 0, 0)
     End Sub
 
+    ''' <summary>
+    ''' The View menu and the toolbar show the view mode, zoom, magnify and rulers of the view.
+    ''' </summary>
+    Private Sub ShowViewChecks(ByVal view As AnnoView)
+        Dim items() As MenuItem = {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}
+        Dim buttons() As ToolBarButton = {ShowNormalButton, ShowWindowButton, ShowWidthButton, ShowDPIButton, ShowCenterButton}
+        Dim i As Integer
+        For i = 0 To items.Length - 1
+            items(i).Checked = (i = view.BiDisp.ViewMode)
+            buttons(i).Pushed = items(i).Checked
+        Next
+        MenuVZoom.Checked = view.BiDisp.Zoom <> 0
+        ZoomButton.Pushed = MenuVZoom.Checked
+        MenuVMagnify.Checked = view.BiDisp.Magnify <> 0
+        MagnifyButton.Pushed = MenuVMagnify.Checked
+        MenuVRulers.Checked = view.BiDisp.Rulers
+    End Sub
+
+    ''' <summary>
+    ''' The view that becomes active takes the user mode chosen, and the menus show its state.
+    ''' </summary>
+    Private Sub Form1_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MdiChildActivate
+        Dim view As AnnoView = ActiveMdiChild
+        If view Is Nothing Then Exit Sub
+        SetUserMode(UsrAnnoMode)
+        ShowViewChecks(view)
+    End Sub
+
     Private Sub MenuVZoomMagnify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVZoom.Click, MenuVMagnify.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuVZoom Then
-            view.BiDisp.Zoom = IIf(view.BiDisp.Zoom = 0, 1, 0)
-            MenuVZoom.Checked = view.BiDisp.Zoom <> 0
-            ZoomButton.Pushed = MenuVZoom.Checked
+            If view.BiDisp.Zoom = 0 Then view.BiDisp.Zoom = 1 Else view.BiDisp.Zoom = 0
         Else
-            view.BiDisp.Magnify = IIf(view.BiDisp.Magnify = 0, 1, 0)
-            MenuVMagnify.Checked = view.BiDisp.Magnify <> 0
-            MagnifyButton.Pushed = MenuVMagnify.Checked
+            If view.BiDisp.Magnify = 0 Then view.BiDisp.Magnify = 1 Else view.BiDisp.Magnify = 0
         End If
+        ShowViewChecks(view)
         view.BiDisp.UpdateControl(0, 0, 0, 0)
     End Sub
 
     Private Sub MenuVZoomInOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVZoomIn.Click, MenuVZoomOut.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuVZoomIn Then
@@ -51,7 +73,7 @@ Partial Public Class Form1
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         view.BiDisp.Rulers = Not view.BiDisp.Rulers
-        MenuVRulers.Checked = view.BiDisp.Rulers
+        ShowViewChecks(view)
         view.BiDisp.UpdateControl(0, 0, 0, 0)
     End Sub
 
@@ -59,6 +81,7 @@ Partial Public Class Form1
     ''' Both View menus show and hide the two toolbars, and both keep their check marks in step.
     ''' </summary>
     Private Sub MenuVToolBars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVToolBar.Click, MenuVToolBar1.Click, MenuVAnnoToolBar.Click, MenuVAnnoToolBar1.Click
+        sender = MainMenuItem(sender)
         Dim bar As ToolBar = IIf(sender Is MenuVToolBar Or sender Is MenuVToolBar1, ToolBar, AnnoToolBar)
         bar.Visible = Not bar.Visible
         MenuVToolBar.Checked = ToolBar.Visible
@@ -68,6 +91,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MenuImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuIFHoriz.Click, MenuIFVert.Click, MenuIInvert.Click, MenuIR90.Click, MenuIR180.Click, MenuIR270.Click
+        sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         If sender Is MenuIFHoriz Then

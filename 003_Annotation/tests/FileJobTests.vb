@@ -52,14 +52,34 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
-    Public Sub UnknownExtensionIsRefusedAndItsViewClosed()
-        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-notes.txt")
-        File.WriteAllText(fileName, "not an image")
-        Dim caption As String = Nothing
-        WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
-        mainWin.OpenFile(fileName)
-        Assert.Equal("Annotation", caption)
+    Public Sub ClosingAChangedDocumentWithYesSavesItAndClosesTheView()
+        Open("two-pages.tif")
+        mainWin.MenuIFHoriz.PerformClick()
+        Dim fileName As String = Path.Combine(Path.GetTempPath(), "annotation-closed.tif")
+        File.Delete(fileName)
+        WhenShown("MessageBox", Sub(box)
+                                    ChooseFile(fileName)
+                                    WhenShown("MessageBox", Sub(question) Return, DialogResult.No)
+                                End Sub, DialogResult.Yes)
+        mainWin.MenuClose.PerformClick()
+        Assert.True(File.Exists(fileName))
         Assert.Empty(mainWin.MdiChildren)
+        Assert.False(mainWin.MenuImage.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub UnknownOrBadFileIsRefusedAndItsViewClosed()
+        Dim notes As String = Path.Combine(Path.GetTempPath(), "annotation-notes.txt")
+        File.WriteAllText(notes, "not an image")
+        Dim cals As String = Path.Combine(Path.GetTempPath(), "annotation-bad.cal")
+        File.WriteAllText(cals, "rpelcnt: wide,high".PadRight(2100))
+        For Each fileName As String In New String() {notes, cals}
+            Dim caption As String = Nothing
+            WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
+            mainWin.OpenFile(fileName)
+            Assert.Equal("Annotation", caption)
+            Assert.Empty(mainWin.MdiChildren)
+        Next
         Assert.False(mainWin.MenuViewImage.Visible)
     End Sub
 

@@ -23,6 +23,29 @@ Public Class ViewImageJobTests
     End Sub
 
     <Fact>
+    Public Sub UndoAnnotationAfterATurnLeavesTheObjectsTurned()
+        Dim view As AnnoView = Open("picture.bmp")
+        mainWin.MenuAORect.PerformClick()
+        Drag(view, 5, 5, 15, 10)
+        Drag(view, 25, 20, 35, 25)
+        mainWin.MenuIR90.PerformClick()
+        mainWin.MenuEUAnnotation.PerformClick()
+        Dim picture As Bitmap = Shown(view)
+        Assert.Equal(red, picture.GetPixel(20, 10).ToArgb())
+        Assert.NotEqual(red, picture.GetPixel(5, 7).ToArgb())
+        Assert.NotEqual(red, picture.GetPixel(5, 30).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub ImageWithoutResolutionFlipsAndTurns()
+        Dim view As AnnoView = Open("no-resolution.tif")
+        mainWin.MenuIFHoriz.PerformClick()
+        Assert.Equal(black, Shown(view).GetPixel(45, 10).ToArgb())
+        mainWin.MenuIR90.PerformClick()
+        Assert.Equal(New Integer() {40, 60}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
+    End Sub
+
+    <Fact>
     Public Sub UndoImageGoesNoDeeperThanTheUndoLevel()
         Dim view As AnnoView = Open("two-pages.tif")
         view.BiDisp.SetUndoLevel(1)
@@ -68,7 +91,38 @@ Public Class ViewImageJobTests
     End Sub
 
     <Fact>
-    Public Sub ZoomInThenZoomOutReturnsToTheFirstScale()
+    Public Sub ChecksAndUserModeFollowTheActiveView()
+        Dim first As AnnoView = Open("picture.bmp")
+        mainWin.MenuVFittoWindow.PerformClick()
+        mainWin.MenuAURun.PerformClick()
+        Dim second As AnnoView = Open("picture.bmp")
+        Assert.True(mainWin.MenuVNormal.Checked And mainWin.ShowNormalButton.Pushed And Not mainWin.MenuVFittoWindow.Checked)
+        Assert.True(mainWin.MenuAURun.Checked)
+        mainWin.MenuAORect.PerformClick()
+        Drag(second, 100, 100, 160, 140)
+        Assert.Equal(white, Shown(second).GetPixel(100, 120).ToArgb())
+        first.Activate()
+        Assert.True(mainWin.MenuVFittoWindow.Checked And Not mainWin.MenuVNormal.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub MaximizedViewsMenuCopyDoesEachItemsJobAndShowsItsChecks()
+        Dim view As AnnoView = Open("two-pages.tif")
+        view.WindowState = FormWindowState.Maximized
+        Dim shownMenu As Menu = GetType(Form).GetProperty("ActiveMenu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(mainWin)
+        Dim imageMenu As MenuItem = shownMenu.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = mainWin.MenuImage.Text)
+        imageMenu.MenuItems(mainWin.MenuIFlip.Index).MenuItems(mainWin.MenuIFHoriz.Index).PerformClick()
+        Assert.Equal(64, view.BiDisp.ImageWidth)
+        Assert.Equal(black, Shown(view).GetPixel(53, 10).ToArgb())
+        Dim viewMenu As MenuItem = shownMenu.MenuItems.Cast(Of MenuItem)().First(Function(m) m.Text = mainWin.MenuViewImage.Text And m.Visible)
+        viewMenu.MenuItems(mainWin.MenuVFittoWindow.Index).PerformClick()
+        GetType(MenuItem).GetMethod("OnPopup", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewMenu, New Object() {EventArgs.Empty})
+        Assert.True(viewMenu.MenuItems(mainWin.MenuVFittoWindow.Index).Checked)
+        Assert.False(viewMenu.MenuItems(mainWin.MenuVNormal.Index).Checked)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomOutAndAViewModeReturnToTheFirstScale()
         Dim view As AnnoView = Open("picture.bmp")
         Dim first As Bitmap = Shown(view)
         mainWin.MenuVZoomIn.PerformClick()
@@ -81,6 +135,9 @@ Public Class ViewImageJobTests
                 Assert.Equal(first.GetPixel(x, y), last.GetPixel(x, y))
             Next
         Next
+        mainWin.MenuVZoomIn.PerformClick()
+        mainWin.MenuVNormal.PerformClick()
+        Assert.NotEqual(blue, Shown(view).GetPixel(40, 25).ToArgb())
     End Sub
 
     <Fact>
