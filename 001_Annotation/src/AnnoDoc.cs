@@ -192,12 +192,12 @@ namespace Annotation
 				CurrentView.DisplayImage(hDIB, 0);
                 // SelectPage must follow DisplayImage so the annotations match the newly shown
                 // page.
-                CurrentView.RalnoLix.SelectPage(page);
+                CurrentView.RalnoLix?.SelectPage(page);
                 CurrentView.AfterLoadImage();
 
                 // The new annotation object starts in its own mode, so the user's mode is applied
                 // again.
-                CurrentView.RalnoLix.SetUserMode(mainWin.UsrAnnoMode);
+                CurrentView.RalnoLix?.SetUserMode(mainWin.UsrAnnoMode);
 			}
 		}
 	}

@@ -113,7 +113,7 @@ namespace Annotation
             base.OnKeyDown(e);
             if (e.KeyCode == Keys.PageDown) myDoc.LoadPage((short)(m_nCurrentImage + 1));
             else if (e.KeyCode == Keys.PageUp) myDoc.LoadPage((short)(m_nCurrentImage - 1));
-            else Annotate(hDC => RalnoLix.OnKeyDown(hDC, (uint)e.KeyValue, e.Shift));
+            else Annotate(hDC => RalnoLix.OnKeyDown(hDC, (uint)e.KeyCode, e.Shift));
         }
 
         protected override void OnKeyPress(KeyPressEventArgs e)
@@ -125,7 +125,7 @@ namespace Annotation
         protected override void OnKeyUp(KeyEventArgs e)
         {
             base.OnKeyUp(e);
-            Annotate(hDC => RalnoLix.OnKeyUp(hDC, (uint)e.KeyValue, e.Shift));
+            Annotate(hDC => RalnoLix.OnKeyUp(hDC, (uint)e.KeyCode, e.Shift));
         }
     }
 }

@@ -131,6 +131,31 @@ namespace Annotation001.Tests
         }
 
         [Fact]
+        public void PageDownGoesOnWithoutAnnotationsWhenTheAnnFileCannotBeRead()
+        {
+            string pdf = Copy("two-pages.pdf");
+            File.WriteAllText(Path.Combine(dir, "two-pages.ann"), "");
+            AnnoView view = Open(pdf).CurrentView;
+            On(view, "KeyDown", new KeyEventArgs(Keys.PageDown));
+            Assert.Equal(1, view.m_nCurrentImage);
+            Assert.Equal(400, Width(view));
+            Assert.Null(view.RalnoLix);
+        }
+
+        [Fact]
+        public void ShiftWithAnArrowMovesTheSelectedObjectByTen()
+        {
+            AnnoView view = Open(Copy("two-pages.tif")).CurrentView;
+            view.RalnoLix.SetNewObject(AnnoData.EnumAnnoType.A_RECT);
+            On(view, "MouseDown", new MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0));
+            On(view, "MouseUp", new MouseEventArgs(MouseButtons.Left, 1, 30, 20, 0));
+            On(view, "KeyDown", new KeyEventArgs(Keys.Right | Keys.Shift));
+            AnnoData.Anno_Prop p = new AnnoData.Anno_Prop();
+            view.RalnoLix.GetProperties(ref p);
+            Assert.Equal(20, p.lPosX);
+        }
+
+        [Fact]
         public void BrokenPdfAndUnknownFileGiveTheirMessages()
         {
             Func<string> message = AnswerMessageBox();
