@@ -81,7 +81,7 @@ namespace Stubs
             }
             catch (Exception)
             {
-                // a missing file, or a header or image that cannot be read
+                // a missing file, or one that cannot be read
                 lastError = 1;
                 return 0;
             }

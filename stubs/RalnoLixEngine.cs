@@ -42,8 +42,6 @@ namespace Stubs
         // what the next object is made with
         AnnoObject settings = new AnnoObject { Color = Palette[(int)SyneVel.Color.acoRed] };
 
-        public StampMode StampMode { get; set; }
-
         // ---- connection points: the control's event source ----
 
         public void EnumConnectionPoints(out IEnumConnectionPoints ppEnum)
@@ -363,13 +361,9 @@ namespace Stubs
             }
             Point[] at = { new Point(x, y) };
             using (Matrix toScreen = dc.Graphics.Transform) toScreen.TransformPoints(at);
-            LastMenu = popup;
             popup.Show(dc.Window, at[0]);
             return false;
         }
-
-        /// <summary>The pop-up menu shown last, for the program's tests to choose from.</summary>
-        public static ContextMenu LastMenu;
 
         public bool OnMouseMove(long hDC, short button, short shift, int x, int y)
         {
@@ -563,10 +557,7 @@ namespace Stubs
 
         // ---- the image turned or flipped under the objects of the page ----
 
-        /// <summary>
-        /// Moves the page's objects as the image moves, and so the objects as each undo step keeps
-        /// them; the extent is the image's before.
-        /// </summary>
+        /// <summary>Moves the page's objects, and each undo step's, as the image moves; the extent is the image's before.</summary>
         void FollowImage(Func<Point, Point> move, int quarters)
         {
             for (int step = -1; step < undo.Count; step++)

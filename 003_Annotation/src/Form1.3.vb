@@ -96,7 +96,7 @@ Partial Public Class Form1
     Public Sub UpdateObjectMenu()
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim items() As MenuItem = {MenuAOSelect, MenuAOWhiteout, MenuAONote, MenuAOStamp, MenuAOHighlight, MenuAOLine, MenuAORect, MenuAOEllipse, MenuAORoundedrect, MenuAOText, MenuAOFreehand, MenuAOMetaFile, MenuAORubberStamp, MenuAOVoice}
+        Dim items() As MenuItem = ObjectItems()
         Dim buttons() As ToolBarButton = {ASelectButton, AWhiteoutButton, ANoteButton, AStampButton, AHighlightButton, ALineButton, ARectButton, AEllipseButton, ARoundRectButton, ATextButton, AFreehandButton, AMetaButton, Nothing, AVoiceButton}
         Dim iType As Integer = view.RalnoLix.AnnoUIGetType()
         Dim i As Integer
@@ -117,7 +117,7 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' A menu that opens, the copy's too, shows the checks and states of MainMenu1's items.
+    ''' An opening menu, the copy's too, shows the checks and states of MainMenu1's items.
     ''' </summary>
     Private Sub Menu_Popup(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuFile.Popup, MenuItemEdit.Popup, MenuViewImage.Popup, MenuImage.Popup, MenuAnnotation.Popup
         ShowItemStates(sender, MainMenuItem(sender))
@@ -147,7 +147,8 @@ Partial Public Class Form1
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         Dim fileName As String = AnnotationFile(New SaveFileDialog)
-        If Not fileName Is Nothing AndAlso Not view.RalnoLix.AnnoSaveToFile(fileName) Then
+        If fileName Is Nothing Then Exit Sub
+        If Not view.RalnoLix.AnnoSaveToFile(fileName) Then
             MessageBox.Show("Error saving annotation.", "Annotation", MessageBoxButtons.OK)
         End If
     End Sub
@@ -247,9 +248,14 @@ Partial Public Class Form1
         Dim document As New PrintDocument
         document.DocumentName = view.GetDocument().szFileName
         If PrinterName <> "" Then document.PrinterSettings.PrinterName = PrinterName
-        AddHandler document.PrintPage, Sub(s As Object, page As PrintPageEventArgs) view.BiDisp.DrawImageTo(page.Graphics, page.MarginBounds)
+        AddHandler document.PrintPage, AddressOf Document_PrintPage
         printDialog.Document = document
         If printDialog.ShowDialog() = DialogResult.OK Then document.Print()
+    End Sub
+
+    Private Sub Document_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
+        Dim view As AnnoView = ActiveMdiChild
+        view.BiDisp.DrawImageTo(e.Graphics, e.MarginBounds)
     End Sub
 
     ''' <summary>

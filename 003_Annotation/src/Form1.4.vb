@@ -12,6 +12,10 @@ Partial Public Class Form1
         Return New MenuItem() {MenuALBlack, MenuALDarkGray, MenuALBlue, MenuALRed, MenuALPurple, MenuALGreen, MenuALCyan, MenuALYellow, MenuALLightGray, MenuALWhite}
     End Function
 
+    Private Function ObjectItems() As MenuItem()
+        Return New MenuItem() {MenuAOSelect, MenuAOWhiteout, MenuAONote, MenuAOStamp, MenuAOHighlight, MenuAOLine, MenuAORect, MenuAOEllipse, MenuAORoundedrect, MenuAOText, MenuAOFreehand, MenuAOMetaFile, MenuAORubberStamp, MenuAOVoice}
+    End Function
+
     Private Sub MenuAUDesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAUDesign.Click
         SetUserMode(SyneVel.UserModes.mDesign)
     End Sub
@@ -24,8 +28,7 @@ Partial Public Class Form1
         sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        Dim items() As MenuItem = {MenuAOSelect, MenuAOWhiteout, MenuAONote, MenuAOStamp, MenuAOHighlight, MenuAOLine, MenuAORect, MenuAOEllipse, MenuAORoundedrect, MenuAOText, MenuAOFreehand, MenuAOMetaFile, MenuAORubberStamp, MenuAOVoice}
-        view.RalnoLix.AnnoUISetNewObject(Array.IndexOf(items, sender))
+        view.RalnoLix.AnnoUISetNewObject(Array.IndexOf(ObjectItems(), sender))
         UpdateObjectMenu()
     End Sub
 
@@ -47,12 +50,14 @@ Partial Public Class Form1
 
     Private Sub MenuAOMetaFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAOMetaFile.Click
         Dim view As AnnoView = ActiveMdiChild
-        If Not view Is Nothing AndAlso view.LoadMetaImage() Then UpdateObjectMenu()
+        If view Is Nothing Then Exit Sub
+        If view.LoadMetaImage() Then UpdateObjectMenu()
     End Sub
 
     Private Sub MenuAOStamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuAOStamp.Click
         Dim view As AnnoView = ActiveMdiChild
-        If Not view Is Nothing AndAlso view.LoadStampImage() Then UpdateObjectMenu()
+        If view Is Nothing Then Exit Sub
+        If view.LoadStampImage() Then UpdateObjectMenu()
     End Sub
 
     ''' <summary>
@@ -165,7 +170,7 @@ Partial Public Class Form1
         If fontDialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         aFontName = fontDialog.Font.Name
         aFontSize = CInt(fontDialog.Font.SizeInPoints)
-        nWeight = IIf(fontDialog.Font.Bold, 700, 400)
+        If fontDialog.Font.Bold Then nWeight = 700 Else nWeight = 400
         aFontItalic = fontDialog.Font.Italic
         aFontUnderline = fontDialog.Font.Underline
         aFontStrikethru = fontDialog.Font.Strikeout
@@ -204,7 +209,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuEUSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEUSet.Click
         Dim answer As String = InputBox("Number of undo levels:", "Annotation", CStr(UndoLevel))
-        If Not IsNumeric(answer) OrElse CInt(answer) < 0 OrElse CInt(answer) > Short.MaxValue Then Exit Sub
+        If Not IsNumeric(answer) Then Exit Sub
+        If CInt(answer) < 0 Or CInt(answer) > Short.MaxValue Then Exit Sub
         UndoLevel = CShort(answer)
         Dim view As AnnoView
         For Each view In Me.MdiChildren
@@ -228,7 +234,8 @@ Partial Public Class Form1
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
         Dim fileName As String = AnnotationFile(New SaveFileDialog)
-        If Not fileName Is Nothing AndAlso Not view.RalnoLix.AnnoObjSaveSelected(fileName) Then
+        If fileName Is Nothing Then Exit Sub
+        If Not view.RalnoLix.AnnoObjSaveSelected(fileName) Then
             MessageBox.Show("No annotation object is selected.", "Annotation", MessageBoxButtons.OK)
         End If
     End Sub

@@ -82,7 +82,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MenuVToolBars_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuVToolBar.Click, MenuVToolBar1.Click, MenuVAnnoToolBar.Click, MenuVAnnoToolBar1.Click
         sender = MainMenuItem(sender)
-        Dim bar As ToolBar = IIf(sender Is MenuVToolBar Or sender Is MenuVToolBar1, ToolBar, AnnoToolBar)
+        Dim bar As ToolBar = AnnoToolBar
+        If sender Is MenuVToolBar Or sender Is MenuVToolBar1 Then bar = ToolBar
         bar.Visible = Not bar.Visible
         MenuVToolBar.Checked = ToolBar.Visible
         MenuVToolBar1.Checked = ToolBar.Visible
@@ -151,7 +152,9 @@ Partial Public Class Form1
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim help As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")
         Try
-            Process.Start(New ProcessStartInfo(help) With {.UseShellExecute = True})
+            Dim info As New ProcessStartInfo(help)
+            info.UseShellExecute = True
+            Process.Start(info)
         Catch ex As Exception
             MessageBox.Show("No viewer could open the help file " & help & ":" & ControlChars.CrLf & ex.Message, "Annotation", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try

@@ -21,7 +21,6 @@ Partial Public Class FormAddCustomMenu
         m_bChecked = checkChecked.Checked
         m_iReturnValue = CType(numReturnValue.Value, Integer)
         textName.Text = ""
-        numReturnValue.Value = Math.Min(numReturnValue.Value + 1, numReturnValue.Maximum)
     End Sub
 
 End Class

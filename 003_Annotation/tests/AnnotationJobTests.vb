@@ -152,6 +152,9 @@ Public Class AnnotationJobTests
         DrawRectangle(view)
         mainWin.MenuEUAnnotation.PerformClick()
         Assert.Equal(red, Shown(view).GetPixel(100, 120).ToArgb())
+        mainWin.MenuIR90.PerformClick()
+        mainWin.MenuEUImage.PerformClick()
+        Assert.Equal(30, view.BiDisp.ImageWidth)
     End Sub
 
     <Fact>
@@ -292,9 +295,10 @@ Public Class AnnotationJobTests
         Dim caption As String = Nothing
         Dim items As New List(Of String)
         Dim chooser As New Threading.Timer(Sub(state)
-                                               Dim popup As ContextMenu = Stubs.RalnoLixEngine.LastMenu
-                                               If popup Is Nothing Then Exit Sub
                                                view.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      Dim tracker As Object = GetType(Control).GetProperty("ActiveTracker", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(view)
+                                                                                      If tracker Is Nothing Then Exit Sub
+                                                                                      Dim popup As ContextMenu = tracker.GetType().GetField("TopMenu").GetValue(tracker)
                                                                                       For Each item As MenuItem In popup.MenuItems
                                                                                           items.Add(item.Text)
                                                                                       Next
@@ -303,7 +307,6 @@ Public Class AnnotationJobTests
                                                                                       GetType(ContextMenu).GetMethod("Hide", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public).Invoke(popup, Nothing)
                                                                                   End Sub))
                                            End Sub, Nothing, 300, Threading.Timeout.Infinite)
-        Stubs.RalnoLixEngine.LastMenu = Nothing
         Mouse(view, "MouseDown", MouseButtons.Right, 130, 100)
         chooser.Dispose()
         Assert.Equal(New String() {"Approve"}, items.ToArray())

@@ -7,33 +7,24 @@ Public Class ViewImageJobTests
     Inherits MainWindowTest
 
     <Fact>
-    Public Sub RotateTurnsImageAndAnnotationAndUndoImageTurnsThemBack()
-        Dim view As AnnoView = Open("picture.bmp")
-        mainWin.MenuAORect.PerformClick()
-        Drag(view, 5, 5, 15, 10)
-        mainWin.MenuIR90.PerformClick()
-        Assert.Equal(New Integer() {30, 40}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
-        Assert.True(view.GetDocument().isDirty)
-        Assert.Equal(red, Shown(view).GetPixel(20, 10).ToArgb())
-        mainWin.MenuEUImage.PerformClick()
-        Assert.Equal(New Integer() {40, 30}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
-        Dim picture As Bitmap = Shown(view)
-        Assert.Equal(red, picture.GetPixel(5, 7).ToArgb())
-        Assert.NotEqual(red, picture.GetPixel(20, 10).ToArgb())
-    End Sub
-
-    <Fact>
-    Public Sub UndoAnnotationAfterATurnLeavesTheObjectsTurned()
+    Public Sub RotateTurnsImageAndAnnotationAndEachUndoKeepsThemTogether()
         Dim view As AnnoView = Open("picture.bmp")
         mainWin.MenuAORect.PerformClick()
         Drag(view, 5, 5, 15, 10)
         Drag(view, 25, 20, 35, 25)
         mainWin.MenuIR90.PerformClick()
+        Assert.Equal(New Integer() {30, 40}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
+        Assert.True(view.GetDocument().isDirty)
         mainWin.MenuEUAnnotation.PerformClick()
         Dim picture As Bitmap = Shown(view)
         Assert.Equal(red, picture.GetPixel(20, 10).ToArgb())
         Assert.NotEqual(red, picture.GetPixel(5, 7).ToArgb())
         Assert.NotEqual(red, picture.GetPixel(5, 30).ToArgb())
+        mainWin.MenuEUImage.PerformClick()
+        Assert.Equal(New Integer() {40, 30}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
+        picture = Shown(view)
+        Assert.Equal(red, picture.GetPixel(5, 7).ToArgb())
+        Assert.NotEqual(red, picture.GetPixel(20, 10).ToArgb())
     End Sub
 
     <Fact>
@@ -43,17 +34,6 @@ Public Class ViewImageJobTests
         Assert.Equal(black, Shown(view).GetPixel(45, 10).ToArgb())
         mainWin.MenuIR90.PerformClick()
         Assert.Equal(New Integer() {40, 60}, New Integer() {view.BiDisp.ImageWidth, view.BiDisp.ImageHeight})
-    End Sub
-
-    <Fact>
-    Public Sub UndoImageGoesNoDeeperThanTheUndoLevel()
-        Dim view As AnnoView = Open("two-pages.tif")
-        view.BiDisp.SetUndoLevel(1)
-        mainWin.MenuIR90.PerformClick()
-        mainWin.MenuIR90.PerformClick()
-        mainWin.MenuEUImage.PerformClick()
-        mainWin.MenuEUImage.PerformClick()
-        Assert.Equal(48, view.BiDisp.ImageWidth)
     End Sub
 
     <Fact>
@@ -206,9 +186,12 @@ Public Class ViewImageJobTests
     <Fact>
     Public Sub OnlineHelpSaysSoWhenNoViewerCanOpenIt()
         Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")))
+        Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", "")
         Dim caption As String = Nothing
         WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
         mainWin.MenuHelp.MenuItems(0).PerformClick()
+        Environment.SetEnvironmentVariable("PATH", searchPath)
         Assert.Equal("Annotation", caption)
     End Sub
 

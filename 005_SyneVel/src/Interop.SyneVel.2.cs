@@ -1158,10 +1158,6 @@ namespace SyneVel
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(363)]
         public virtual extern void AnnoUIDisableAnnoMenuItem(AnnoMenuItem item);
-        /// <summary>
-        /// DispId -552 is the standard DISPID_ABOUTBOX. Containers look for that fixed ID to show
-        /// the control's about dialog, so it must not be renumbered like the other members.
-        /// </summary>
         [DispId(1)]
         public virtual extern StampMode StampMode
         {
@@ -1173,6 +1169,10 @@ namespace SyneVel
         public virtual extern event _DRalnoLixEvents_AnnoDefinedEventHandler AnnoDefined;
         public virtual extern event _DRalnoLixEvents_UserDefinedEventHandler UserDefined;
         public virtual extern event _DRalnoLixEvents_CustomMenuItemClickedEventHandler CustomMenuItemClicked;
+        /// <summary>
+        /// DispId -552 is the standard DISPID_ABOUTBOX. Containers look for that fixed ID to show
+        /// the control's about dialog, so it must not be renumbered like the other members.
+        /// </summary>
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(-552)]
         public virtual extern void AboutBox();
