@@ -9,17 +9,21 @@ Partial Public Class Form1
         sender = MainMenuItem(sender)
         Dim view As AnnoView = ActiveMdiChild
         If view Is Nothing Then Exit Sub
-        view.BiDisp.ViewMode = Array.IndexOf(New MenuItem() {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}, sender)
+        view.BiDisp.ViewMode = Array.IndexOf(ViewModeItems(), sender)
         ShowViewChecks(view)
         view.RalnoLix.AnnoUISetRecalc(True)
         view.BiDisp.UpdateControl(0, 0, 0, 0)
     End Sub
 
+    Private Function ViewModeItems() As MenuItem()
+        Return New MenuItem() {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}
+    End Function
+
     ''' <summary>
     ''' The View menu and the toolbar show the view mode, zoom, magnify and rulers of the view.
     ''' </summary>
     Private Sub ShowViewChecks(ByVal view As AnnoView)
-        Dim items() As MenuItem = {MenuVNormal, MenuVFittoWindow, MenuVFittoWidth, MenuVScaleDPI, MenuVCenter}
+        Dim items() As MenuItem = ViewModeItems()
         Dim buttons() As ToolBarButton = {ShowNormalButton, ShowWindowButton, ShowWidthButton, ShowDPIButton, ShowCenterButton}
         Dim i As Integer
         For i = 0 To items.Length - 1
