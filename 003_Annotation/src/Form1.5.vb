@@ -158,6 +158,10 @@ Partial Public Class Form1
         Try
             Dim info As New ProcessStartInfo(help)
             info.UseShellExecute = True
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                info = New ProcessStartInfo("xdg-open", """" & help & """")
+                info.UseShellExecute = False
+            End If
             Process.Start(info)
         Catch ex As Exception
             MessageBox.Show("No viewer could open the help file " & help & ":" & ControlChars.CrLf & ex.Message, "Annotation", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -184,12 +184,26 @@ Public Class ViewImageJobTests
     End Sub
 
     <Fact>
-    Public Sub OnlineHelpSaysSoWhenNoViewerCanOpenIt()
-        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")))
+    Public Sub OnlineHelpHandsTheReadmeToTheDesktopOpener()
+        Dim help As String = Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")
+        Dim opener As String = Path.Combine(Path.GetTempPath(), "annotation-opener")
+        Dim opened As String = Path.Combine(opener, "opened")
+        Directory.CreateDirectory(opener)
+        File.Delete(opened)
+        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & opened & ".new"" && mv """ & opened & ".new"" """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
         Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", "")
         Dim caption As String = Nothing
         WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
+        Environment.SetEnvironmentVariable("PATH", opener & Path.PathSeparator & searchPath)
+        mainWin.MenuHelp.MenuItems(0).PerformClick()
+        For i As Integer = 1 To 100
+            If File.Exists(opened) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal(help & vbLf, File.ReadAllText(opened))
+        Assert.Null(caption)
+        Environment.SetEnvironmentVariable("PATH", "")
         mainWin.MenuHelp.MenuItems(0).PerformClick()
         Environment.SetEnvironmentVariable("PATH", searchPath)
         Assert.Equal("Annotation", caption)
