@@ -339,9 +339,10 @@ namespace Annotation
         /// </summary>
         public void Dispose()
         {
-            // Dispose does not clear the handle, so a second Dispose passes the same handle to
-            // DestroyAnnoHandle again.
-            DestroyAnnoHandle(AnnoHandle);
+            // Dispose clears the handle, so a second Dispose destroys nothing.
+            if (AnnoHandle != IntPtr.Zero)
+                DestroyAnnoHandle(AnnoHandle);
+            AnnoHandle = IntPtr.Zero;
         }
 
         public static void LoadAnnoDll()
@@ -906,11 +907,10 @@ namespace Annotation
             byte[] data = new byte[iSize];
             Marshal.Copy(p, data, 0, iSize);
             Marshal.FreeHGlobal(p);
-            // FileMode.Create truncates an existing file. If the write throws, the file is left
-            // open and SetChange(false) is not reached.
-            BinaryWriter file = new BinaryWriter(File.Open(filename, FileMode.Create));
-            file.Write(data, 0, iSize);
-            file.Close();
+            // FileMode.Create truncates an existing file. If the write throws, the file is closed
+            // and SetChange(false) is not reached.
+            using (BinaryWriter file = new BinaryWriter(File.Open(filename, FileMode.Create)))
+                file.Write(data, 0, iSize);
             // Clearing the change flag here marks the layer as saved, so a following
             // IsMarkedForSave reflects the save.
             SetChange(false);

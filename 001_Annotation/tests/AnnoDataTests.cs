@@ -79,6 +79,7 @@ namespace Annotation001.Tests
                 Assert.Equal(drawn.lHeight, again.lHeight);
                 Assert.Equal(AnnoData.EnumColor.A_BLUE, (AnnoData.EnumColor)loaded.GetColor());
                 Assert.False(loaded.IsMarkedForSave());
+                loaded.Dispose();
             }
         }
 
