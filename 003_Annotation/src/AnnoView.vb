@@ -139,12 +139,12 @@ Public Class AnnoView
                     CheckAnnoSaveAs(filter)
                     Exit Sub
                 End If
-            End If
-        Else
+            Else
 
-            'Saving DIB in Tiff file will return Unhandled exception error in Windows Explorer without this message.
-            If ShowErr Then
-                MessageBox.Show("Error saving file.", "Annotation", MessageBoxButtons.OK)
+                'Saving DIB in Tiff file will return Unhandled exception error in Windows Explorer without this message.
+                If ShowErr Then
+                    MessageBox.Show("Error saving file.", "Annotation", MessageBoxButtons.OK)
+                End If
             End If
         End If
     End Sub
@@ -152,7 +152,7 @@ Public Class AnnoView
     ''' <summary>
     ''' The save prompt appears only when the document is dirty and this is its last view; other
     ''' views close without asking. Every path that lets the close continue removes this view from
-    ''' viewList, while both Cancel paths set e.Cancel and keep it.
+    ''' viewList, while both Cancel paths and an image that was not saved set e.Cancel and keep it.
     ''' </summary>
     Private Sub AnnoView_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         If myDoc.isDirty And myDoc.viewList.Count = 1 Then
@@ -167,6 +167,11 @@ Public Class AnnoView
                     Ret = SaveFileDialog1.ShowDialog()
                     If Ret = DialogResult.OK Then
                         SaveAs(SaveFileDialog1.FileName, SaveFileDialog1.FilterIndex)
+                        ' An image that was not written keeps the view open with its changes.
+                        If myDoc.isDirty Then
+                            e.Cancel = True
+                            Exit Sub
+                        End If
                         myDoc.viewList.Remove(Me)
                         Exit Sub
                     ElseIf Ret = DialogResult.Cancel Then

@@ -313,7 +313,7 @@ Partial Public Class Form1
     ''' arguments by position, not by name, so the order and width of each parameter must match what
     ''' callers send.
     ''' </summary>
-    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hwnd As Long, ByVal message As Integer, _
+    Private Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal message As Integer, _
     ByVal lParam As Integer, ByVal wParam As Integer) As Integer
 
 End Class

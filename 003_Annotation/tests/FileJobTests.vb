@@ -65,6 +65,21 @@ Public Class FileJobTests
         Assert.True(File.Exists(fileName))
         Assert.Empty(mainWin.MdiChildren)
         Assert.False(mainWin.MenuImage.Enabled)
+        ' The CALS choice writes a 1-bit page as CALS; a colour image it cannot take stays open.
+        Dim calsName As String = Path.Combine(Path.GetTempPath(), "annotation-closed.cal")
+        For Each name As String In New String() {"page.cal", "picture.bmp"}
+            File.Delete(calsName)
+            Open(name)
+            mainWin.MenuIFHoriz.PerformClick()
+            WhenShown("MessageBox", Sub(box)
+                                        ChooseFile(calsName, "CALS Files (*.cal)")
+                                        WhenShown("MessageBox", Sub(question) Return, DialogResult.OK)
+                                    End Sub, DialogResult.Yes)
+            mainWin.MenuClose.PerformClick()
+            Assert.Equal(name = "page.cal", File.Exists(calsName))
+        Next
+        Assert.Equal(1, mainWin.MdiChildren.Length)
+        Assert.True(CType(mainWin.MdiChildren(0), AnnoView).GetDocument().isDirty)
     End Sub
 
     <Fact>
@@ -95,6 +110,11 @@ Public Class FileJobTests
         Assert.Equal(2, saved.m_ImageType)
         Assert.Equal(64, saved.BiDisp.ImageWidth)
         Assert.Equal(48, saved.BiDisp.ImageHeight)
+        ' A page that cannot be written says so.
+        Dim caption As String = Nothing
+        WhenShown("MessageBox", Sub(box) caption = box.Text, DialogResult.OK)
+        view.SaveAs(Path.Combine(fileName & ".bmp", "page"), 1)
+        Assert.Equal("Annotation", caption)
     End Sub
 
 End Class

@@ -60,10 +60,12 @@ Public MustInherit Class MainWindowTest
     End Function
 
     ''' <summary>
-    ''' Types the name into the next file dialog and presses its Open or Save button.
+    ''' Types the name into the next file dialog, after picking the file type when one is given, and
+    ''' presses its Open or Save button.
     ''' </summary>
-    Protected Sub ChooseFile(ByVal fileName As String)
+    Protected Sub ChooseFile(ByVal fileName As String, Optional ByVal fileType As String = Nothing)
         WhenShown("DialogForm", Sub(box)
+                                    If fileType IsNot Nothing Then box.Controls.OfType(Of ComboBox)().First(Function(c) c.Items.Contains(fileType)).SelectedItem = fileType
                                     box.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = fileName
                                     CType(box.AcceptButton, Button).PerformClick()
                                 End Sub, DialogResult.None)
