@@ -36,20 +36,20 @@ namespace SyneVel
             }
         }
 
-        public void CustomMenuItemClicked(short a, int b)
+        public void CustomMenuItemClicked(short ObjectType, int RetValue)
         {
             if (m_CustomMenuItemClickedDelegate != null)
             {
-                m_CustomMenuItemClickedDelegate(a, b);
+                m_CustomMenuItemClickedDelegate(ObjectType, RetValue);
             }
         }
 
         internal _DRalnoLixEvents_SinkHelper()
         {
             m_dwCookie = 0;
-            m_AnnoDefinedDelegate = (SyneVel._DRalnoLixEvents_AnnoDefinedEventHandler)null;
-            m_UserDefinedDelegate = (SyneVel._DRalnoLixEvents_UserDefinedEventHandler)null;
-            m_CustomMenuItemClickedDelegate = (SyneVel._DRalnoLixEvents_CustomMenuItemClickedEventHandler)null;
+            m_AnnoDefinedDelegate = null;
+            m_UserDefinedDelegate = null;
+            m_CustomMenuItemClickedDelegate = null;
         }
     }
 
@@ -68,13 +68,9 @@ namespace SyneVel
         global::System.Runtime.InteropServices.ComTypes.IConnectionPoint connectionPoint = null;
         // Identifier of the events interface looked up on the control. It must match what the
         // control exposes for the lookup to succeed.
-        global::System.Guid eventsGuid = new global::System.Guid(new byte[]
-        {
-            12, 121, 164, 34, 247, 104, 58, 65,
-            154, 240, 105, 96, 5, 161, 187, 83
-        });
+        global::System.Guid eventsGuid = typeof(SyneVel._DRalnoLixEvents).GUID;
         m_ConnectionPointContainer.FindConnectionPoint(ref eventsGuid, out connectionPoint);
-        m_ConnectionPoint = (global::System.Runtime.InteropServices.ComTypes.IConnectionPoint)connectionPoint;
+        m_ConnectionPoint = connectionPoint;
         m_aEventSinkHelpers = new global::System.Collections.ArrayList();
     }
 
@@ -94,10 +90,8 @@ namespace SyneVel
             {
                 Init();
             }
-            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper;
-            sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
+            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
             int cookie;
-            cookie = 0;
             // If Advise throws, the sink is never stored, so the list holds only connected sinks.
             m_ConnectionPoint.Advise(sinkHelper, out cookie);
             sinkHelper.m_dwCookie = cookie;
@@ -170,10 +164,8 @@ namespace SyneVel
             {
                 Init();
             }
-            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper;
-            sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
+            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
             int cookie;
-            cookie = 0;
             m_ConnectionPoint.Advise(sinkHelper, out cookie);
             sinkHelper.m_dwCookie = cookie;
             sinkHelper.m_UserDefinedDelegate = handler;
@@ -240,10 +232,8 @@ namespace SyneVel
             {
                 Init();
             }
-            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper;
-            sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
+            SyneVel._DRalnoLixEvents_SinkHelper sinkHelper = new SyneVel._DRalnoLixEvents_SinkHelper();
             int cookie;
-            cookie = 0;
             m_ConnectionPoint.Advise(sinkHelper, out cookie);
             sinkHelper.m_dwCookie = cookie;
             sinkHelper.m_CustomMenuItemClickedDelegate = handler;
@@ -365,22 +355,5 @@ namespace SyneVel
         Finalize();
         global::System.GC.SuppressFinalize(this);
     }
-    }
-
-    /// <summary>
-    /// Values are distinct powers of two, so items can be combined in one mask. For example,
-    /// mniCopy | mniPaste gives 5.
-    /// </summary>
-    public enum AnnoMenuItem
-    {
-        mniCopy = 1,
-        mniCut = 2,
-        mniPaste = 4,
-        mniUndo = 8,
-        mniApply = 16,
-        mniDeselect = 32,
-        mniLoad = 64,
-        mniAdd = 128,
-        mniSave = 256,
     }
 }

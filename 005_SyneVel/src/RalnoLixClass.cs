@@ -7,16 +7,15 @@ namespace SyneVel
     /// <summary>
     /// This type is a runtime-callable wrapper: ComImport makes the runtime create the native
     /// coclass registered under this GUID, so the GUID must match the registered class exactly or
-    /// construction fails. ClassInterface value 0 is ClassInterfaceType.None, so no class interface
-    /// is generated and callers reach the members only through the interfaces listed in the base
-    /// list. TypeLibType 38 combines the FControl, FLicensed and FCanCreate flags (32 + 4 + 2).
+    /// construction fails. With ClassInterfaceType.None no class interface is generated and
+    /// callers reach the members only through the interfaces listed in the base list.
     /// ComSourceInterfaces names the event source interface as a null-separated list, and the
     /// trailing "\0\0" ends that list.
     /// </summary>
     [Guid("B27DC3CE-FF81-4DCF-9B80-0E69D61BED2A")]
     [ComSourceInterfaces("SyneVel._DRalnoLixEvents\0\0")]
-    [TypeLibType((short)38)]
-    [ClassInterface((short)0)]
+    [TypeLibType(TypeLibTypeFlags.FControl | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FCanCreate)]
+    [ClassInterface(ClassInterfaceType.None)]
     [ComImport]
     public class RalnoLixClass : _DRalnoLix, RalnoLix, _DRalnoLixEvents_Event
     {
