@@ -163,8 +163,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeBorderColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderColor(component);
 		}
 
         public virtual void AnnoObjSetDateTimeBackgroundColor(short red, short green, short blue) {
@@ -180,8 +179,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBackgroundColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeBackgroundColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBackgroundColor(component);
 		}
 
         /// <summary>
@@ -201,8 +199,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderLeft", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetDateTimeBorderLeft();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderLeft();
 		}
 
         public virtual void AnnoObjSetDateTimeBorderTop([MarshalAs(UnmanagedType.Bool)] bool borderTop) {
@@ -218,8 +215,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderTop", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetDateTimeBorderTop();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderTop();
 		}
 
         public virtual void AnnoObjSetDateTimeBorderRight([MarshalAs(UnmanagedType.Bool)] bool borderRight) {
@@ -235,8 +231,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderRight", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetDateTimeBorderRight();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderRight();
 		}
 
         public virtual void AnnoObjSetDateTimeBorderBottom([MarshalAs(UnmanagedType.Bool)] bool borderBottom) {
@@ -252,8 +247,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderBottom", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetDateTimeBorderBottom();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderBottom();
 		}
 
         public virtual void AnnoObjSetDateTimeBorderThickness(double borderThickness) {
@@ -269,9 +263,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeBorderThickness", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			// The cast to double is redundant. The value is returned as the control reports it.
-			double retValue = ((double)(this.ocx.AnnoObjGetDateTimeBorderThickness()));
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeBorderThickness();
 		}
 
         public virtual void AnnoObjSetDateTimeTextColor(short red, short green, short blue) {
@@ -287,8 +279,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeTextColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeTextColor(component);
 		}
 
         public virtual void AnnoObjSetDateTimePlaceHolderText(string placeholderText) {
@@ -304,8 +295,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimePlaceHolderText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetDateTimePlaceHolderText();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimePlaceHolderText();
 		}
 
         /// <summary>
@@ -317,8 +307,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeNumberOfClicks", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeNumberOfClicks();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeNumberOfClicks();
 		}
 
         public virtual void AnnoObjIncDateTimeNumberOfClicks() {
@@ -382,8 +371,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxTooltip", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxTooltip();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxTooltip();
 		}
 
         public virtual void AnnoObjSetTextboxNote(string note) {
@@ -399,8 +387,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxNote", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxNote();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxNote();
 		}
 
         public virtual void AnnoObjSetTextboxPattern(string pattern) {
@@ -416,8 +403,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxPattern", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxPattern();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxPattern();
 		}
 
         public virtual void AnnoObjSetTextboxType(SyneVel.TextboxType type) {
@@ -437,8 +423,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxType();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxType();
 		}
 
         public virtual void AnnoObjSetTextboxTabIndex(int tabIndex) {
@@ -454,8 +439,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxTabIndex", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxTabIndex();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxTabIndex();
 		}
 
         public virtual void AnnoObjSetTextboxBorderLeft([MarshalAs(UnmanagedType.Bool)] bool borderLeft) {
@@ -471,8 +455,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderLeft", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetTextboxBorderLeft();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderLeft();
 		}
 
         public virtual void AnnoObjSetTextboxBorderTop([MarshalAs(UnmanagedType.Bool)] bool borderTop) {
@@ -488,8 +471,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderTop", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetTextboxBorderTop();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderTop();
 		}
 
         public virtual void AnnoObjSetTextboxBorderRight([MarshalAs(UnmanagedType.Bool)] bool borderRight) {
@@ -505,8 +487,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderRight", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetTextboxBorderRight();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderRight();
 		}
 
         public virtual void AnnoObjSetTextboxBorderBottom([MarshalAs(UnmanagedType.Bool)] bool borderBottom) {
@@ -522,8 +503,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderBottom", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetTextboxBorderBottom();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderBottom();
 		}
 
         public virtual void AnnoObjSetTextboxBorderThickness(double borderThickness) {
@@ -539,8 +519,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderThickness", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			double retValue = ((double)(this.ocx.AnnoObjGetTextboxBorderThickness()));
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderThickness();
 		}
 
         public virtual void AnnoObjSetTextboxTextColor(short red, short green, short blue) {
@@ -556,8 +535,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxTextColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxTextColor(component);
 		}
 
         public virtual void AnnoObjSetTextboxBackgroundColor(short red, short green, short blue) {
@@ -573,8 +551,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBackgroundColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxBackgroundColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBackgroundColor(component);
 		}
 
         public virtual void AnnoObjSetTextboxBorderColor(short red, short green, short blue) {
@@ -590,8 +567,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxBorderColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxBorderColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxBorderColor(component);
 		}
 
         /// <summary>
@@ -610,8 +586,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxNumberOfCells", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxNumberOfCells();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxNumberOfCells();
 		}
 
         public virtual string AnnoObjGetMultilineTextboxFieldName() {
@@ -619,8 +594,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxFieldName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxFieldName();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxFieldName();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxFieldName(string fieldName) {
@@ -644,8 +618,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxText();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxText();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxPlaceHolderText(string placeholderText) {
@@ -661,8 +634,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxPlaceHolderText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxPlaceHolderText();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxPlaceHolderText();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxMaxCharacters(int maxCharacters) {
@@ -678,8 +650,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxMaxCharacters", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetMultilineTextboxMaxCharacters();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxMaxCharacters();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxRequired([MarshalAs(UnmanagedType.Bool)] bool required) {
@@ -695,8 +666,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxRequired", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetMultilineTextboxRequired();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxRequired();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxTooltip(string tooltip) {
@@ -712,8 +682,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxTooltip", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxTooltip();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxTooltip();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxNote(string note) {
@@ -729,8 +698,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxNote", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxNote();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxNote();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxPattern(string pattern) {
@@ -746,8 +714,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxPattern", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMultilineTextboxPattern();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxPattern();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxTabIndex(int tabIndex) {
@@ -763,8 +730,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxTabIndex", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetMultilineTextboxTabIndex();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxTabIndex();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderLeft([MarshalAs(UnmanagedType.Bool)] bool borderLeft) {
@@ -780,8 +746,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderLeft", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetMultilineTextboxBorderLeft();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderLeft();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderTop([MarshalAs(UnmanagedType.Bool)] bool borderTop) {
@@ -797,8 +762,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderTop", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetMultilineTextboxBorderTop();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderTop();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderRight([MarshalAs(UnmanagedType.Bool)] bool borderRight) {
@@ -814,8 +778,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderRight", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetMultilineTextboxBorderRight();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderRight();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderBottom([MarshalAs(UnmanagedType.Bool)] bool borderBottom) {
@@ -831,8 +794,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderBottom", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetMultilineTextboxBorderBottom();
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderBottom();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderThickness(double borderThickness) {
@@ -848,8 +810,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderThickness", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			double retValue = ((double)(this.ocx.AnnoObjGetMultilineTextboxBorderThickness()));
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderThickness();
 		}
 
         public virtual void AnnoObjSetMultilineTextboxTextColor(short red, short green, short blue) {
@@ -865,8 +826,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetMultilineTextboxTextColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxTextColor(component);
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBackgroundColor(short red, short green, short blue) {
@@ -882,8 +842,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBackgroundColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetMultilineTextboxBackgroundColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBackgroundColor(component);
 		}
 
         public virtual void AnnoObjSetMultilineTextboxBorderColor(short red, short green, short blue) {
@@ -899,8 +858,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMultilineTextboxBorderColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetMultilineTextboxBorderColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetMultilineTextboxBorderColor(component);
 		}
 
         /// <summary>
@@ -911,8 +869,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTime", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			System.DateTime retValue = this.ocx.AnnoObjGetDateTime();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTime();
 		}
 
         public virtual void AnnoObjSetDateTime(System.DateTime dateTime) {
@@ -928,8 +885,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeFieldName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetDateTimeFieldName();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeFieldName();
 		}
 
         public virtual void AnnoObjSetDateTimeFieldName(string fieldName) {
@@ -945,8 +901,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetDateTimeText();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeText();
 		}
 
         public virtual void AnnoObjSetDateTimeText(string text) {
@@ -962,8 +917,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeNote", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetDateTimeNote();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeNote();
 		}
 
         public virtual void AnnoObjSetDateTimeNote(string note) {
@@ -982,8 +936,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMinDateTimeText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMinDateTimeText();
-			return retValue;
+			return this.ocx.AnnoObjGetMinDateTimeText();
 		}
 
         public virtual void AnnoObjSetMinDateTimeText(string text) {
@@ -999,8 +952,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetMaxDateTimeText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetMaxDateTimeText();
-			return retValue;
+			return this.ocx.AnnoObjGetMaxDateTimeText();
 		}
 
         public virtual void AnnoObjSetMaxDateTimeText(string text) {
@@ -1019,8 +971,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeFormat", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeFormat();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeFormat();
 		}
 
         public virtual void AnnoObjSetDateTimeFormat(SyneVel.DateTimeFormat format) {
@@ -1036,8 +987,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeRequired", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetDateTimeRequired();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeRequired();
 		}
 
         public virtual void AnnoObjSetDateTimeRequired([MarshalAs(UnmanagedType.Bool)] bool required) {
@@ -1053,8 +1003,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeTooltip", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetDateTimeTooltip();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeTooltip();
 		}
 
         public virtual void AnnoObjSetDateTimeTooltip(string tooltip) {
@@ -1070,8 +1019,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeTabIndex", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeTabIndex();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeTabIndex();
 		}
 
         public virtual void AnnoObjSetDateTimeTabIndex(int tabIndex) {
@@ -1091,8 +1039,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTime_TimeStyle", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTime_TimeStyle();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTime_TimeStyle();
 		}
 
         public virtual void AnnoObjSetDateTime_TimeStyle(SyneVel.TimeStyle style) {
@@ -1111,8 +1058,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetDateTimeStyle", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetDateTimeStyle();
-			return retValue;
+			return this.ocx.AnnoObjGetDateTimeStyle();
 		}
 
         public virtual string AnnoObjGetFontFaceName() {
@@ -1120,8 +1066,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetFontFaceName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetFontFaceName();
-			return retValue;
+			return this.ocx.AnnoObjGetFontFaceName();
 		}
 
         /// <summary>
@@ -1133,8 +1078,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetRGBColorComponent", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetRGBColorComponent(component);
-			return retValue;
+			return this.ocx.AnnoObjGetRGBColorComponent(component);
 		}
 
         public virtual int AnnoObjGetNoteTextColorComps(short component) {
@@ -1142,8 +1086,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetNoteTextColorComps", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetNoteTextColorComps(component);
-			return retValue;
+			return this.ocx.AnnoObjGetNoteTextColorComps(component);
 		}
 
         public virtual short AnnoObjGetHyperlinkType() {
@@ -1151,8 +1094,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetHyperlinkType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoObjGetHyperlinkType();
-			return retValue;
+			return this.ocx.AnnoObjGetHyperlinkType();
 		}
 
         public virtual string AnnoObjGetHyperlinkStr() {
@@ -1160,8 +1102,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetHyperlinkStr", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetHyperlinkStr();
-			return retValue;
+			return this.ocx.AnnoObjGetHyperlinkStr();
 		}
 
         public virtual int AnnoUIGetRGBColorComponent(short component) {
@@ -1169,8 +1110,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetRGBColorComponent", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetRGBColorComponent(component);
-			return retValue;
+			return this.ocx.AnnoUIGetRGBColorComponent(component);
 		}
 
         public virtual int AnnoUIGetNoteTextColorComps(short component) {
@@ -1178,8 +1118,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetNoteTextColorComps", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetNoteTextColorComps(component);
-			return retValue;
+			return this.ocx.AnnoUIGetNoteTextColorComps(component);
 		}
 
         public virtual string AnnoUIGetHyperlinkStr() {
@@ -1187,8 +1126,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetHyperlinkStr", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoUIGetHyperlinkStr();
-			return retValue;
+			return this.ocx.AnnoUIGetHyperlinkStr();
 		}
 
         public virtual short AnnoUIGetHyperlinkType() {
@@ -1196,8 +1134,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetHyperlinkType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetHyperlinkType();
-			return retValue;
+			return this.ocx.AnnoUIGetHyperlinkType();
 		}
 
         /// <summary>
@@ -1208,8 +1145,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjProperties", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetEventObjProperties(property);
-			return retValue;
+			return this.ocx.GetEventObjProperties(property);
 		}
 
         /// <summary>
@@ -1221,8 +1157,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("SetLayerNumberAt", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.SetLayerNumberAt(layer, index);
-			return retValue;
+			return this.ocx.SetLayerNumberAt(layer, index);
 		}
 
         public virtual short GetLayerNumberAt(short index) {
@@ -1230,8 +1165,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetLayerNumberAt", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetLayerNumberAt(index);
-			return retValue;
+			return this.ocx.GetLayerNumberAt(index);
 		}
 
         /// <summary>
@@ -1242,8 +1176,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("SetNumberOfLayers", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.SetNumberOfLayers(nLayers);
-			return retValue;
+			return this.ocx.SetNumberOfLayers(nLayers);
 		}
 
         public virtual bool SetLayersExt() {
@@ -1251,8 +1184,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("SetLayersExt", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.SetLayersExt();
-			return retValue;
+			return this.ocx.SetLayersExt();
 		}
 
         public virtual int AnnoObjGetBKColor(short component) {
@@ -1260,8 +1192,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetBKColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetBKColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetBKColor(component);
 		}
 
         public virtual int AnnoUIGetBKColor(short component) {
@@ -1269,8 +1200,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetBKColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetBKColor(component);
-			return retValue;
+			return this.ocx.AnnoUIGetBKColor(component);
 		}
 
         /// <summary>
@@ -1282,8 +1212,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSetBKColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjSetBKColor(red, green, blue);
-			return retValue;
+			return this.ocx.AnnoObjSetBKColor(red, green, blue);
 		}
 
         public virtual bool AnnoUISetBKColor(short red, short green, short blue) {
@@ -1291,8 +1220,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetBKColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetBKColor(red, green, blue);
-			return retValue;
+			return this.ocx.AnnoUISetBKColor(red, green, blue);
 		}
 
         /// <summary>
@@ -1304,8 +1232,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjBKColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjBKColor(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.GetEventObjBKColor(ref red, ref green, ref blue);
 		}
 
         /// <summary>
@@ -1317,8 +1244,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoCreateCustomMenu", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			long retValue = this.ocx.AnnoCreateCustomMenu();
-			return retValue;
+			return this.ocx.AnnoCreateCustomMenu();
 		}
 
         /// <summary>
@@ -1342,10 +1268,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoAddCustomMenuItem", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			// The result is held in ret because the name retValue is already taken by the
-			// parameter.
-			bool ret = this.ocx.AnnoAddCustomMenuItem(menu, menuItemName, enabled, @checked, retValue);
-			return ret;
+			return this.ocx.AnnoAddCustomMenuItem(menu, menuItemName, enabled, @checked, retValue);
 		}
 
         /// <summary>
@@ -1356,8 +1279,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoCheckMenuItem", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoCheckMenuItem(menu, menuItem, @checked);
-			return retValue;
+			return this.ocx.AnnoCheckMenuItem(menu, menuItem, @checked);
 		}
 
         public virtual bool AnnoIsMenuItemChecked(long menu, int menuItem) {
@@ -1365,8 +1287,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoIsMenuItemChecked", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoIsMenuItemChecked(menu, menuItem);
-			return retValue;
+			return this.ocx.AnnoIsMenuItemChecked(menu, menuItem);
 		}
 
         public virtual bool AnnoEnableMenuItem(long menu, int menuItem, [MarshalAs(UnmanagedType.Bool)] bool enabled) {
@@ -1374,8 +1295,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoEnableMenuItem", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoEnableMenuItem(menu, menuItem, enabled);
-			return retValue;
+			return this.ocx.AnnoEnableMenuItem(menu, menuItem, enabled);
 		}
 
         public virtual bool AnnoIsMenuItemEnabled(long menu, int menuItem) {
@@ -1383,8 +1303,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoIsMenuItemEnabled", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoIsMenuItemEnabled(menu, menuItem);
-			return retValue;
+			return this.ocx.AnnoIsMenuItemEnabled(menu, menuItem);
 		}
 
         /// <summary>
@@ -1395,9 +1314,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSetMenuItemReturnValue", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			// The success flag is named ret because retValue here is the stored value being set.
-			bool ret = this.ocx.AnnoSetMenuItemReturnValue(menu, menuItem, retValue);
-			return ret;
+			return this.ocx.AnnoSetMenuItemReturnValue(menu, menuItem, retValue);
 		}
 
         public virtual int AnnoGetMenuItemReturnValue(long menu, int menuItem) {
@@ -1405,8 +1322,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetMenuItemReturnValue", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoGetMenuItemReturnValue(menu, menuItem);
-			return retValue;
+			return this.ocx.AnnoGetMenuItemReturnValue(menu, menuItem);
 		}
 
         public virtual bool AnnoSetMenuItemName(long menu, int menuItem, string menuItemName) {
@@ -1414,8 +1330,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSetMenuItemName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSetMenuItemName(menu, menuItem, menuItemName);
-			return retValue;
+			return this.ocx.AnnoSetMenuItemName(menu, menuItem, menuItemName);
 		}
 
         public virtual string AnnoGetMenuItemName(long menu, int menuItem) {
@@ -1423,8 +1338,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetMenuItemName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoGetMenuItemName(menu, menuItem);
-			return retValue;
+			return this.ocx.AnnoGetMenuItemName(menu, menuItem);
 		}
 
         /// <summary>
@@ -1435,8 +1349,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetMenuItemsCount", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoGetMenuItemsCount(menu);
-			return retValue;
+			return this.ocx.AnnoGetMenuItemsCount(menu);
 		}
 
         /// <summary>
@@ -1448,8 +1361,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("OnMouseDownExt", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.OnMouseDownExt(hMenu, hDC, button, shift, x, y);
-			return retValue;
+			return this.ocx.OnMouseDownExt(hMenu, hDC, button, shift, x, y);
 		}
 
         /// <summary>
@@ -1461,8 +1373,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSetDisplayAreaSize", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSetDisplayAreaSize(lOffsetX, lOffsetY, lWidth, lHeight);
-			return retValue;
+			return this.ocx.AnnoSetDisplayAreaSize(lOffsetX, lOffsetY, lWidth, lHeight);
 		}
 
         /// <summary>
@@ -1473,8 +1384,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSetDisplayWindow", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSetDisplayWindow(hwndDisplay);
-			return retValue;
+			return this.ocx.AnnoSetDisplayWindow(hwndDisplay);
 		}
 
         /// <summary>
@@ -1486,8 +1396,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("LoadWangAnnotations", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.LoadWangAnnotations(wangData, wangDataSize, pageNumber, dPIX, dPIY);
-			return retValue;
+			return this.ocx.LoadWangAnnotations(wangData, wangDataSize, pageNumber, dPIX, dPIY);
 		}
 
         /// <summary>
@@ -1499,8 +1408,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("LoadWangAnnotationsFromTIFF", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.LoadWangAnnotationsFromTIFF(szTiffFileName, pageNumber, tagNumber, szTiffDllName);
-			return retValue;
+			return this.ocx.LoadWangAnnotationsFromTIFF(szTiffFileName, pageNumber, tagNumber, szTiffDllName);
 		}
 
         public virtual SyneVel.ShapeType AnnoObjGetShapeType() {
@@ -1508,8 +1416,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetShapeType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			SyneVel.ShapeType retValue = this.ocx.AnnoObjGetShapeType();
-			return retValue;
+			return this.ocx.AnnoObjGetShapeType();
 		}
 
         public virtual SyneVel.ShapeType AnnoUIGetShapeType() {
@@ -1517,8 +1424,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetShapeType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			SyneVel.ShapeType retValue = this.ocx.AnnoUIGetShapeType();
-			return retValue;
+			return this.ocx.AnnoUIGetShapeType();
 		}
 
         /// <summary>
@@ -1529,8 +1435,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSetShapeType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjSetShapeType(shapeType);
-			return retValue;
+			return this.ocx.AnnoObjSetShapeType(shapeType);
 		}
 
         public virtual bool AnnoUISetShapeType(SyneVel.ShapeType shapeType) {
@@ -1538,8 +1443,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetShapeType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetShapeType(shapeType);
-			return retValue;
+			return this.ocx.AnnoUISetShapeType(shapeType);
 		}
 
         /// <summary>
@@ -1551,8 +1455,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetTextEditorBackground", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetTextEditorBackground(component);
-			return retValue;
+			return this.ocx.AnnoUIGetTextEditorBackground(component);
 		}
 
         public virtual void AnnoUISetTextEditorBackground(short red, short green, short blue) {
@@ -1571,8 +1474,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIOnTimer", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIOnTimer();
-			return retValue;
+			return this.ocx.AnnoUIOnTimer();
 		}
 
         public virtual bool AnnoUIIsTextEditorBackgroundTransparent() {
@@ -1580,8 +1482,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIIsTextEditorBackgroundTransparent", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIIsTextEditorBackgroundTransparent();
-			return retValue;
+			return this.ocx.AnnoUIIsTextEditorBackgroundTransparent();
 		}
 
         /// <summary>
@@ -1613,8 +1514,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetDefaultCheckBoxSize", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoGetDefaultCheckBoxSize();
-			return retValue;
+			return this.ocx.AnnoGetDefaultCheckBoxSize();
 		}
 
         public virtual void AnnoSetDefaultCheckBoxState([MarshalAs(UnmanagedType.Bool)] bool @checked) {
@@ -1630,8 +1530,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetDefaultCheckBoxState", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoGetDefaultCheckBoxState();
-			return retValue;
+			return this.ocx.AnnoGetDefaultCheckBoxState();
 		}
 
         public virtual void AnnoSetDefaultCheckBoxType(SyneVel.MarkType type) {
@@ -1650,8 +1549,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetDefaultCheckBoxType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoGetDefaultCheckBoxType();
-			return retValue;
+			return this.ocx.AnnoGetDefaultCheckBoxType();
 		}
 
         public virtual void AnnoObjSetCheckBoxType(SyneVel.MarkType type) {
@@ -1667,8 +1565,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetCheckBoxType();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxType();
 		}
 
         public virtual void AnnoObjSetCheckBoxChecked([MarshalAs(UnmanagedType.Bool)] bool @checked) {
@@ -1684,8 +1581,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxChecked", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetCheckBoxChecked();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxChecked();
 		}
 
         public virtual void AnnoObjSetCheckBoxFieldName(string fieldName) {
@@ -1701,8 +1597,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxFieldName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetCheckBoxFieldName();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxFieldName();
 		}
 
         public virtual void AnnoObjSetCheckBoxRequired([MarshalAs(UnmanagedType.Bool)] bool required) {
@@ -1718,8 +1613,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxRequired", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetCheckBoxRequired();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxRequired();
 		}
 
         public virtual void AnnoObjSetCheckBoxTooltip(string tooltip) {
@@ -1735,8 +1629,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxTooltip", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetCheckBoxTooltip();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxTooltip();
 		}
 
         public virtual void AnnoObjSetCheckBoxGroup(string group) {
@@ -1752,8 +1645,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxGroup", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetCheckBoxGroup();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxGroup();
 		}
 
         public virtual void AnnoObjSetCheckBoxNote(string note) {
@@ -1769,8 +1661,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxNote", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetCheckBoxNote();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxNote();
 		}
 
         /// <summary>
@@ -1789,8 +1680,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxValueIfChecked", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetCheckBoxValueIfChecked();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxValueIfChecked();
 		}
 
         public virtual void AnnoObjSetCheckBoxTabIndex(int tabIndex) {
@@ -1806,8 +1696,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxTabIndex", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetCheckBoxTabIndex();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxTabIndex();
 		}
 
         public virtual void AnnoObjSetCheckBoxSizeInPoints(int sizeInPoints) {
@@ -1823,8 +1712,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxSizeInPoints", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetCheckBoxSizeInPoints();
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxSizeInPoints();
 		}
 
         public virtual void AnnoObjSetCheckBoxBackgroundColor(short red, short green, short blue) {
@@ -1840,8 +1728,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxBackgroundColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetCheckBoxBackgroundColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxBackgroundColor(component);
 		}
 
         public virtual void AnnoObjSetCheckBoxMarkColor(short red, short green, short blue) {
@@ -1857,8 +1744,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetCheckBoxMarkColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetCheckBoxMarkColor(component);
-			return retValue;
+			return this.ocx.AnnoObjGetCheckBoxMarkColor(component);
 		}
 
         public virtual string AnnoObjGetTextboxFieldName() {
@@ -1866,8 +1752,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxFieldName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxFieldName();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxFieldName();
 		}
 
         public virtual void AnnoObjSetTextboxFieldName(string fieldName) {
@@ -1891,8 +1776,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxText();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxText();
 		}
 
         public virtual void AnnoObjSetTextboxPlaceHolderText(string placeholderText) {
@@ -1908,8 +1792,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxPlaceHolderText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetTextboxPlaceHolderText();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxPlaceHolderText();
 		}
 
         public virtual void AnnoObjSetTextboxMaxCharacters(int maxCharacters) {
@@ -1925,8 +1808,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxMaxCharacters", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextboxMaxCharacters();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxMaxCharacters();
 		}
 
         public virtual void AnnoObjSetTextboxRequired([MarshalAs(UnmanagedType.Bool)] bool required) {
@@ -1942,8 +1824,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextboxRequired", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetTextboxRequired();
-			return retValue;
+			return this.ocx.AnnoObjGetTextboxRequired();
 		}
 
         public virtual int AnnoObjGetLayer() {
@@ -1951,8 +1832,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetLayer", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetLayer();
-			return retValue;
+			return this.ocx.AnnoObjGetLayer();
 		}
 
         /// <summary>
@@ -1963,8 +1843,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSetText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjSetText(text);
-			return retValue;
+			return this.ocx.AnnoObjSetText(text);
 		}
 
         /// <summary>
@@ -2041,8 +1920,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextAlign();
-			return retValue;
+			return this.ocx.AnnoObjGetTextAlign();
 		}
 
         public virtual bool AnnoUISetTextAlign(int align) {
@@ -2050,8 +1928,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetTextAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetTextAlign(align);
-			return retValue;
+			return this.ocx.AnnoUISetTextAlign(align);
 		}
 
         public virtual int AnnoUIGetTextAlign() {
@@ -2059,8 +1936,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetTextAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetTextAlign();
-			return retValue;
+			return this.ocx.AnnoUIGetTextAlign();
 		}
 
         public virtual void AnnoObjSetBorder([MarshalAs(UnmanagedType.Bool)] bool drawBorder) {
@@ -2079,8 +1955,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetBorder", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetBorder();
-			return retValue;
+			return this.ocx.AnnoObjGetBorder();
 		}
 
         public virtual bool AnnoUISetBorder([MarshalAs(UnmanagedType.Bool)] bool drawBorder) {
@@ -2088,8 +1963,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetBorder", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetBorder(drawBorder);
-			return retValue;
+			return this.ocx.AnnoUISetBorder(drawBorder);
 		}
 
         public virtual int AnnoUIGetBorder() {
@@ -2097,8 +1971,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetBorder", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetBorder();
-			return retValue;
+			return this.ocx.AnnoUIGetBorder();
 		}
 
         public virtual void AnnoObjSetOpaque([MarshalAs(UnmanagedType.Bool)] bool opaqueNote) {
@@ -2117,8 +1990,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetOpaque", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetOpaque();
-			return retValue;
+			return this.ocx.AnnoObjGetOpaque();
 		}
 
         public virtual bool AnnoUISetOpaque([MarshalAs(UnmanagedType.Bool)] bool opaqueNote) {
@@ -2126,8 +1998,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetOpaque", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetOpaque(opaqueNote);
-			return retValue;
+			return this.ocx.AnnoUISetOpaque(opaqueNote);
 		}
 
         public virtual int AnnoUIGetOpaque() {
@@ -2135,8 +2006,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetOpaque", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetOpaque();
-			return retValue;
+			return this.ocx.AnnoUIGetOpaque();
 		}
 
         public virtual void AnnoObjSetMetafile(string fileName) {
@@ -2163,8 +2033,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetRubberStamp", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoObjGetRubberStamp();
-			return retValue;
+			return this.ocx.AnnoObjGetRubberStamp();
 		}
 
         public virtual short AnnoUIGetRubberStamp() {
@@ -2172,8 +2041,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetRubberStamp", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetRubberStamp();
-			return retValue;
+			return this.ocx.AnnoUIGetRubberStamp();
 		}
 
         public virtual bool AnnoUISetMetafile(string fileName) {
@@ -2181,8 +2049,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetMetafile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetMetafile(fileName);
-			return retValue;
+			return this.ocx.AnnoUISetMetafile(fileName);
 		}
 
         public virtual bool AnnoUISetRubberStamp(short rubberStampType) {
@@ -2190,8 +2057,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetRubberStamp", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetRubberStamp(rubberStampType);
-			return retValue;
+			return this.ocx.AnnoUISetRubberStamp(rubberStampType);
 		}
 
         /// <summary>
@@ -2203,8 +2069,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetRGBColorComponents", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetRGBColorComponents(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.AnnoObjGetRGBColorComponents(ref red, ref green, ref blue);
 		}
 		
 		public virtual void AnnoObjSetRGBColorComponents(int red, int green, int blue) {
@@ -2220,8 +2085,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetRGBColorComponents", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIGetRGBColorComponents(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.AnnoUIGetRGBColorComponents(ref red, ref green, ref blue);
 		}
 		
 		public virtual void AnnoUISetRGBColorComponents(int red, int green, int blue) {
@@ -2240,8 +2104,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSaveSelected", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjSaveSelected(fileName);
-			return retValue;
+			return this.ocx.AnnoObjSaveSelected(fileName);
 		}
 
         /// <summary>
@@ -2252,8 +2115,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("SetUndoLevel", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.SetUndoLevel(level);
-			return retValue;
+			return this.ocx.SetUndoLevel(level);
 		}
 
         public virtual short GetUndoLevel() {
@@ -2261,8 +2123,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetUndoLevel", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetUndoLevel();
-			return retValue;
+			return this.ocx.GetUndoLevel();
 		}
 
         public virtual bool AnnoUIUndo() {
@@ -2270,8 +2131,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIUndo", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIUndo();
-			return retValue;
+			return this.ocx.AnnoUIUndo();
 		}
 
         public virtual short GetUndoSize() {
@@ -2279,8 +2139,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetUndoSize", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetUndoSize();
-			return retValue;
+			return this.ocx.GetUndoSize();
 		}
 
         public virtual bool AnnoCopyToClipboard() {
@@ -2288,8 +2147,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoCopyToClipboard", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoCopyToClipboard();
-			return retValue;
+			return this.ocx.AnnoCopyToClipboard();
 		}
 
         public virtual bool AnnoPasteFromClipboard() {
@@ -2297,8 +2155,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoPasteFromClipboard", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoPasteFromClipboard();
-			return retValue;
+			return this.ocx.AnnoPasteFromClipboard();
 		}
 
         public virtual bool AnnoCutToClipboard() {
@@ -2306,8 +2163,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoCutToClipboard", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoCutToClipboard();
-			return retValue;
+			return this.ocx.AnnoCutToClipboard();
 		}
 
         /// <summary>
@@ -2318,8 +2174,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetNoteTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetNoteTextColor(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.AnnoObjGetNoteTextColor(ref red, ref green, ref blue);
 		}
 
         public virtual bool AnnoUIGetNoteTextColor(ref short red, ref short green, ref short blue) {
@@ -2327,8 +2182,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetNoteTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIGetNoteTextColor(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.AnnoUIGetNoteTextColor(ref red, ref green, ref blue);
 		}
 
         public virtual void AnnoObjSetNoteTextColor(short red, short green, short blue) {
@@ -2344,8 +2198,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetNoteTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetNoteTextColor(red, green, blue);
-			return retValue;
+			return this.ocx.AnnoUISetNoteTextColor(red, green, blue);
 		}
 
         public virtual bool AnnoUIRotateObj90() {
@@ -2353,8 +2206,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIRotateObj90", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIRotateObj90();
-			return retValue;
+			return this.ocx.AnnoUIRotateObj90();
 		}
 
         public virtual bool AnnoUIRotateObj180() {
@@ -2362,8 +2214,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIRotateObj180", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIRotateObj180();
-			return retValue;
+			return this.ocx.AnnoUIRotateObj180();
 		}
 
         public virtual bool AnnoUIRotateObj270() {
@@ -2371,8 +2222,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIRotateObj270", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIRotateObj270();
-			return retValue;
+			return this.ocx.AnnoUIRotateObj270();
 		}
 
         public virtual bool AnnoUISetTextVAlign(int lVAlign) {
@@ -2380,8 +2230,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetTextVAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetTextVAlign(lVAlign);
-			return retValue;
+			return this.ocx.AnnoUISetTextVAlign(lVAlign);
 		}
 
         public virtual int AnnoObjGetTextVAlign() {
@@ -2389,8 +2238,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetTextVAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetTextVAlign();
-			return retValue;
+			return this.ocx.AnnoObjGetTextVAlign();
 		}
 
         public virtual void AnnoObjSetTextVAlign(int lVAlign) {
@@ -2406,8 +2254,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetTextVAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetTextVAlign();
-			return retValue;
+			return this.ocx.AnnoUIGetTextVAlign();
 		}
 
         public virtual short AnnoUIGetUserMode() {
@@ -2415,8 +2262,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetUserMode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetUserMode();
-			return retValue;
+			return this.ocx.AnnoUIGetUserMode();
 		}
 
         public virtual bool AnnoUISetUserMode(short mode) {
@@ -2424,8 +2270,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetUserMode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetUserMode(mode);
-			return retValue;
+			return this.ocx.AnnoUISetUserMode(mode);
 		}
 
         /// <summary>
@@ -2436,8 +2281,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetHyperlink", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetHyperlink(ref hyperlinkType);
-			return retValue;
+			return this.ocx.AnnoObjGetHyperlink(ref hyperlinkType);
 		}
 
         public virtual bool AnnoObjSetHyperlink(string hyperlink, short type) {
@@ -2445,8 +2289,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSetHyperlink", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjSetHyperlink(hyperlink, type);
-			return retValue;
+			return this.ocx.AnnoObjSetHyperlink(hyperlink, type);
 		}
 
         public virtual string AnnoUIGetHyperlink(ref short type) {
@@ -2454,8 +2297,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetHyperlink", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoUIGetHyperlink(ref type);
-			return retValue;
+			return this.ocx.AnnoUIGetHyperlink(ref type);
 		}
 
         public virtual bool AnnoUISetHyperlink(string hyperlink, short type) {
@@ -2463,8 +2305,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetHyperlink", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetHyperlink(hyperlink, type);
-			return retValue;
+			return this.ocx.AnnoUISetHyperlink(hyperlink, type);
 		}
 
         /// <summary>
@@ -2476,8 +2317,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetEventObjType();
-			return retValue;
+			return this.ocx.GetEventObjType();
 		}
 		
 		/// <summary>
@@ -2500,8 +2340,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjColorInf", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjColorInf(ref standardColor, ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.GetEventObjColorInf(ref standardColor, ref red, ref green, ref blue);
 		}
 
         public virtual bool GetEventObjTextColor(ref short red, ref short green, ref short blue) {
@@ -2509,8 +2348,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjTextColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjTextColor(ref red, ref green, ref blue);
-			return retValue;
+			return this.ocx.GetEventObjTextColor(ref red, ref green, ref blue);
 		}
 
         public virtual bool GetEventLineWidth(ref short width) {
@@ -2518,8 +2356,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventLineWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventLineWidth(ref width);
-			return retValue;
+			return this.ocx.GetEventLineWidth(ref width);
 		}
 
         public virtual bool GetEventLineType(ref short type) {
@@ -2527,8 +2364,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventLineType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventLineType(ref type);
-			return retValue;
+			return this.ocx.GetEventLineType(ref type);
 		}
 
         public virtual int GetEventObjOnPage() {
@@ -2536,8 +2372,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjOnPage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetEventObjOnPage();
-			return retValue;
+			return this.ocx.GetEventObjOnPage();
 		}
 
         public virtual string GetEventObjText() {
@@ -2545,8 +2380,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.GetEventObjText();
-			return retValue;
+			return this.ocx.GetEventObjText();
 		}
 
         public virtual string GetEventObjFileName() {
@@ -2554,8 +2388,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjFileName", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.GetEventObjFileName();
-			return retValue;
+			return this.ocx.GetEventObjFileName();
 		}
 
         /// <summary>
@@ -2566,8 +2399,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjBitmap", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			long retValue = this.ocx.GetEventObjBitmap();
-			return retValue;
+			return this.ocx.GetEventObjBitmap();
 		}
 
         public virtual int GetEventObjStampMode() {
@@ -2575,8 +2407,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjStampMode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetEventObjStampMode();
-			return retValue;
+			return this.ocx.GetEventObjStampMode();
 		}
 
         public virtual int GetEventObjOnLayer() {
@@ -2584,8 +2415,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjOnLayer", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetEventObjOnLayer();
-			return retValue;
+			return this.ocx.GetEventObjOnLayer();
 		}
 
         public virtual bool GetEventObjTextAlign(ref int hAlign, ref int vAlign) {
@@ -2593,8 +2423,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjTextAlign", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjTextAlign(ref hAlign, ref vAlign);
-			return retValue;
+			return this.ocx.GetEventObjTextAlign(ref hAlign, ref vAlign);
 		}
 
         public virtual bool GetEventObjBorder(ref short border) {
@@ -2602,8 +2431,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjBorder", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjBorder(ref border);
-			return retValue;
+			return this.ocx.GetEventObjBorder(ref border);
 		}
 
         public virtual bool GetEventObjOpaque(ref short opaque) {
@@ -2611,8 +2439,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjOpaque", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.GetEventObjOpaque(ref opaque);
-			return retValue;
+			return this.ocx.GetEventObjOpaque(ref opaque);
 		}
 
         public virtual short GetEventObjRStampType() {
@@ -2620,8 +2447,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjRStampType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetEventObjRStampType();
-			return retValue;
+			return this.ocx.GetEventObjRStampType();
 		}
 
         public virtual short GetEventObjHyperlinkType() {
@@ -2629,8 +2455,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjHyperlinkType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetEventObjHyperlinkType();
-			return retValue;
+			return this.ocx.GetEventObjHyperlinkType();
 		}
 
         public virtual string GetEventObjHyperlink() {
@@ -2638,8 +2463,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetEventObjHyperlink", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.GetEventObjHyperlink();
-			return retValue;
+			return this.ocx.GetEventObjHyperlink();
 		}
 
         /// <summary>
@@ -2651,8 +2475,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSaveToTiffExt", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSaveToTiffExt(fileName, tagID, savingType, annoPage, tiffPage);
-			return retValue;
+			return this.ocx.AnnoSaveToTiffExt(fileName, tagID, savingType, annoPage, tiffPage);
 		}
 		
 		public virtual string AnnoObjGetVoiceFile() {
@@ -2660,8 +2483,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetVoiceFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetVoiceFile();
-			return retValue;
+			return this.ocx.AnnoObjGetVoiceFile();
 		}
 		
 		public virtual void AnnoObjSetVoiceFile(string voiceFile) {
@@ -2677,8 +2499,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetVoiceFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoUIGetVoiceFile();
-			return retValue;
+			return this.ocx.AnnoUIGetVoiceFile();
 		}
 		
 		public virtual bool AnnoUISetVoiceFile(string voiceFile) {
@@ -2686,8 +2507,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetVoiceFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetVoiceFile(voiceFile);
-			return retValue;
+			return this.ocx.AnnoUISetVoiceFile(voiceFile);
 		}
 		
 		/// <summary>
@@ -2699,8 +2519,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetRectCoords", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetRectCoords(rectCorner);
-			return retValue;
+			return this.ocx.AnnoObjGetRectCoords(rectCorner);
 		}
 		
 		public virtual int AnnoUIGetUpdateRectCoords(short rectCorner) {
@@ -2708,8 +2527,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetUpdateRectCoords", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetUpdateRectCoords(rectCorner);
-			return retValue;
+			return this.ocx.AnnoUIGetUpdateRectCoords(rectCorner);
 		}
 		
 		public virtual int AnnoObjGetPosCoords(short coordinate) {
@@ -2717,8 +2535,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetPosCoords", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetPosCoords(coordinate);
-			return retValue;
+			return this.ocx.AnnoObjGetPosCoords(coordinate);
 		}
 		
 		public virtual int AnnoObjGetSizeCoords(short direction) {
@@ -2726,8 +2543,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetSizeCoords", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetSizeCoords(direction);
-			return retValue;
+			return this.ocx.AnnoObjGetSizeCoords(direction);
 		}
 		
 		public virtual int AnnoObjGetFontProps(short propertyType) {
@@ -2735,8 +2551,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetFontProps", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetFontProps(propertyType);
-			return retValue;
+			return this.ocx.AnnoObjGetFontProps(propertyType);
 		}
 		
 		/// <summary>
@@ -2747,8 +2562,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetLastAnnoError", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetLastAnnoError();
-			return retValue;
+			return this.ocx.GetLastAnnoError();
 		}
 		
 		/// <summary>
@@ -2760,8 +2574,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("DeleteAnnoObj", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.DeleteAnnoObj(hDC);
-			return retValue;
+			return this.ocx.DeleteAnnoObj(hDC);
 		}
 		
 		public virtual void AnnoDrawAll(long hDC) {
@@ -2796,8 +2609,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSelect", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjSelect(x, y);
-			return retValue;
+			return this.ocx.AnnoObjSelect(x, y);
 		}
 		
 		/// <summary>
@@ -2808,8 +2620,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("CreateAnnoObj", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.CreateAnnoObj(type);
-			return retValue;
+			return this.ocx.CreateAnnoObj(type);
 		}
 
         /// <summary>
@@ -2820,8 +2631,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjSelectNext", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjSelectNext();
-			return retValue;
+			return this.ocx.AnnoObjSelectNext();
 		}
 		
 		public virtual void AnnoObjDeselect(long hDC) {
@@ -2900,8 +2710,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetColor();
-			return retValue;
+			return this.ocx.AnnoObjGetColor();
 		}
 		
 		public virtual int AnnoObjGetLineWidth() {
@@ -2909,8 +2718,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetLineWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetLineWidth();
-			return retValue;
+			return this.ocx.AnnoObjGetLineWidth();
 		}
 		
 		public virtual short AnnoObjGetLineType() {
@@ -2918,8 +2726,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetLineType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoObjGetLineType();
-			return retValue;
+			return this.ocx.AnnoObjGetLineType();
 		}
 		
 		public virtual short AnnoObjGetObjType() {
@@ -2927,8 +2734,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetObjType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoObjGetObjType();
-			return retValue;
+			return this.ocx.AnnoObjGetObjType();
 		}
 		
 		/// <summary>
@@ -2955,8 +2761,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjPtInObj", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjPtInObj(x, y);
-			return retValue;
+			return this.ocx.AnnoObjPtInObj(x, y);
 		}
 		
 		/// <summary>
@@ -3071,8 +2876,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("OnMouseDown", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.OnMouseDown(hDC, button, shift, x, y);
-			return retValue;
+			return this.ocx.OnMouseDown(hDC, button, shift, x, y);
 		}
 
         public virtual bool OnMouseUp(long hDC, short button, short shift, int x, int y) {
@@ -3080,8 +2884,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("OnMouseUp", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.OnMouseUp(hDC, button, shift, x, y);
-			return retValue;
+			return this.ocx.OnMouseUp(hDC, button, shift, x, y);
 		}
 
         public virtual bool OnMouseMove(long hDC, short button, short shift, int x, int y) {
@@ -3089,8 +2892,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("OnMouseMove", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.OnMouseMove(hDC, button, shift, x, y);
-			return retValue;
+			return this.ocx.OnMouseMove(hDC, button, shift, x, y);
 		}
 
         public virtual bool OnMouseDblClick(long hDC, short button, short shift, int x, int y) {
@@ -3098,8 +2900,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("OnMouseDblClick", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.OnMouseDblClick(hDC, button, shift, x, y);
-			return retValue;
+			return this.ocx.OnMouseDblClick(hDC, button, shift, x, y);
 		}
 
         /// <summary>
@@ -3110,8 +2911,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIOnKeyUp", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIOnKeyUp(hDC, keyCode, shift);
-			return retValue;
+			return this.ocx.AnnoUIOnKeyUp(hDC, keyCode, shift);
 		}
 
         public virtual bool AnnoUIOnKeyDown(long hDC, short keyCode, short shift) {
@@ -3119,8 +2919,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIOnKeyDown", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIOnKeyDown(hDC, keyCode, shift);
-			return retValue;
+			return this.ocx.AnnoUIOnKeyDown(hDC, keyCode, shift);
 		}
 
         public virtual bool AnnoUISetLineType(short type) {
@@ -3128,8 +2927,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetLineType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetLineType(type);
-			return retValue;
+			return this.ocx.AnnoUISetLineType(type);
 		}
 
         public virtual bool AnnoUISetLineWidth(int width) {
@@ -3137,8 +2935,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetLineWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetLineWidth(width);
-			return retValue;
+			return this.ocx.AnnoUISetLineWidth(width);
 		}
 
         /// <summary>
@@ -3149,8 +2946,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetImage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetImage(dib);
-			return retValue;
+			return this.ocx.AnnoUISetImage(dib);
 		}
 		
 		public virtual void AnnoUISetNewObject(short type) {
@@ -3209,8 +3005,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetLineWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetLineWidth();
-			return retValue;
+			return this.ocx.AnnoUIGetLineWidth();
 		}
 
         public virtual short AnnoUIGetLineType() {
@@ -3218,8 +3013,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetLineType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetLineType();
-			return retValue;
+			return this.ocx.AnnoUIGetLineType();
 		}
 
         public virtual int AnnoUIGetColor() {
@@ -3227,8 +3021,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetColor();
-			return retValue;
+			return this.ocx.AnnoUIGetColor();
 		}
 
         public virtual short AnnoUIGetType() {
@@ -3236,8 +3029,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetType", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.AnnoUIGetType();
-			return retValue;
+			return this.ocx.AnnoUIGetType();
 		}
 		
 		public virtual int AnnoUIGetMode() {
@@ -3245,8 +3037,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetMode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoUIGetMode();
-			return retValue;
+			return this.ocx.AnnoUIGetMode();
 		}
 
         public virtual bool AnnoUIGetSaved() {
@@ -3254,8 +3045,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetSaved", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIGetSaved();
-			return retValue;
+			return this.ocx.AnnoUIGetSaved();
 		}
 
         public virtual bool AnnoUIGetEnableUI() {
@@ -3263,8 +3053,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIGetEnableUI", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIGetEnableUI();
-			return retValue;
+			return this.ocx.AnnoUIGetEnableUI();
 		}
 
         public virtual bool AnnoUISetColor(int color) {
@@ -3272,8 +3061,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUISetColor", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUISetColor(color);
-			return retValue;
+			return this.ocx.AnnoUISetColor(color);
 		}
 
         /// <summary>
@@ -3292,8 +3080,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoGetVersion", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoGetVersion();
-			return retValue;
+			return this.ocx.AnnoGetVersion();
 		}
 
         public virtual void AnnoObjGetRect(ref int left, ref int top, ref int right, ref int bottom) {
@@ -3309,8 +3096,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string retValue = this.ocx.AnnoObjGetText();
-			return retValue;
+			return this.ocx.AnnoObjGetText();
 		}
 
         public virtual void AnnoObjGetPos(ref int x, ref int y) {
@@ -3355,8 +3141,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoUIOnChar", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoUIOnChar(hDC, keyCode);
-			return retValue;
+			return this.ocx.AnnoUIOnChar(hDC, keyCode);
 		}
 
         public virtual bool AnnoLoadFromTiff(string fileName, short tagID) {
@@ -3364,8 +3149,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoLoadFromTiff", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoLoadFromTiff(fileName, tagID);
-			return retValue;
+			return this.ocx.AnnoLoadFromTiff(fileName, tagID);
 		}
 
         public virtual bool AnnoLoadFromFile(string fileName) {
@@ -3373,8 +3157,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoLoadFromFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoLoadFromFile(fileName);
-			return retValue;
+			return this.ocx.AnnoLoadFromFile(fileName);
 		}
 
         public virtual bool AnnoSaveToTiff(string fileName, short tagID) {
@@ -3382,8 +3165,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSaveToTiff", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSaveToTiff(fileName, tagID);
-			return retValue;
+			return this.ocx.AnnoSaveToTiff(fileName, tagID);
 		}
 
         public virtual bool AnnoSaveToFile(string fileName) {
@@ -3391,8 +3173,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoSaveToFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoSaveToFile(fileName);
-			return retValue;
+			return this.ocx.AnnoSaveToFile(fileName);
 		}
 
         /// <summary>
@@ -3404,8 +3185,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoBurnin", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			long retValue = this.ocx.AnnoBurnin(hDib);
-			return retValue;
+			return this.ocx.AnnoBurnin(hDib);
 		}
 
         public virtual void DeleteObjectsFromPage(short page) {
@@ -3436,8 +3216,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetFont", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.AnnoObjGetFont(ref height, ref width, ref escapement, ref orientation, ref weight, ref italic, ref underline, ref strikeOut, ref charSet, ref outPrecision, ref clipPrecision, ref quality, ref pitchAndFamily, ref faceName);
-			return retValue;
+			return this.ocx.AnnoObjGetFont(ref height, ref width, ref escapement, ref orientation, ref weight, ref italic, ref underline, ref strikeOut, ref charSet, ref outPrecision, ref clipPrecision, ref quality, ref pitchAndFamily, ref faceName);
 		}
 
         public virtual void AnnoObjSetStampMode(int stampMode) {
@@ -3453,8 +3232,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("AnnoObjGetStampMode", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.AnnoObjGetStampMode();
-			return retValue;
+			return this.ocx.AnnoObjGetStampMode();
 		}
 
         public virtual int GetCurrentPage() {
@@ -3462,8 +3240,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetCurrentPage", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetCurrentPage();
-			return retValue;
+			return this.ocx.GetCurrentPage();
 		}
 
         public virtual void SelectLayer(int layer) {
@@ -3479,8 +3256,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetCurrentLayer", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int retValue = this.ocx.GetCurrentLayer();
-			return retValue;
+			return this.ocx.GetCurrentLayer();
 		}
 
         /// <summary>
@@ -3492,8 +3268,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("SetLayers", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool retValue = this.ocx.SetLayers(ref layers, numOfLayers);
-			return retValue;
+			return this.ocx.SetLayers(ref layers, numOfLayers);
 		}
 
         /// <summary>
@@ -3505,8 +3280,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetLayers", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetLayers(ref layers, maxLayer);
-			return retValue;
+			return this.ocx.GetLayers(ref layers, maxLayer);
 		}
 
         public virtual short GetLayerNumber() {
@@ -3514,8 +3288,7 @@ namespace AxSyneVel
 			{
 				throw new AxHost.InvalidActiveXStateException("GetLayerNumber", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			short retValue = this.ocx.GetLayerNumber();
-			return retValue;
+			return this.ocx.GetLayerNumber();
 		}
 
         public virtual void AnnoObjSetLayer(int layer) {
