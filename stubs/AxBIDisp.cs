@@ -345,7 +345,7 @@ namespace AxBIDISPLib
             if (dc != null) dc.Graphics.Dispose();
         }
 
-        public void UpdateControl(int top, int bottom, int left, int right)
+        public void UpdateControl(int left, int top, int right, int bottom)
         {
             Invalidate();
             Update();

@@ -121,17 +121,17 @@ Public Class AnnoDoc
         ' Valid pages run from 0 to m_nNumOfPages - 1. Any other value is ignored without a
         ' message.
         If (page < CurrentView.m_nNumOfPages And page > -1) Then
-            Dim m_hNewDib As Long
+            Dim hNewDib As Long
             Dim obj As Object
             obj = CreateObject("BITIFF.BITiffCtrl.1")
-            m_hNewDib = obj.LoadTiffIntoDIB(szFileName, page, False)
+            hNewDib = obj.LoadTiffIntoDIB(szFileName, page, False)
             ' If the page fails to load, the current page, image and annotations stay as they
             ' were.
-            If m_hNewDib <> 0 Then
+            If hNewDib <> 0 Then
                 CurrentView.m_nCurrentImage = page
                 CurrentView.RalnoLix.AnnoLoadFromTiff(szFileName, 0)
-                CurrentView.BiDisp.hDib = m_hNewDib
-                CurrentView.RalnoLix.AnnoSetDPI(m_hNewDib)
+                CurrentView.BiDisp.hDib = hNewDib
+                CurrentView.RalnoLix.AnnoSetDPI(hNewDib)
                 ' hDib is assigned first so that the extent uses the new page's size.
                 CurrentView.RalnoLix.AnnoUISetExtent(CurrentView.BiDisp.ImageWidth, CurrentView.BiDisp.ImageHeight)
                 'set the initial current page

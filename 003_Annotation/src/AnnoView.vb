@@ -58,9 +58,7 @@ Public Class AnnoView
     ''' </summary>
     Public Sub SetTitle()
         If BiDisp.hDib <> 0 Then
-            Dim tmp As String
-            tmp = GetDocument.szFileName & " - " & Convert.ToString(m_nNumOfPages, 10) + ":" + Convert.ToString(m_nCurrentImage + 1, 10)
-            Me.Text = tmp
+            Me.Text = GetDocument.szFileName & " - " & Convert.ToString(m_nNumOfPages, 10) + ":" + Convert.ToString(m_nCurrentImage + 1, 10)
         End If
     End Sub
 
@@ -74,7 +72,6 @@ Public Class AnnoView
         Dim BiObj As Object
         Dim ShowErr As Boolean = True
 
-        bResult = Nothing
         ' An extension is added only when the name has none, so "scan" with filter 2 becomes
         ' "scan.bmp" while "scan.tif" with filter 2 stays as given.
         If Path.GetExtension(fileName).Length = 0 Then
@@ -128,7 +125,7 @@ Public Class AnnoView
                         ' index, e.g. 0 for a one-page file.
                         Dim nPages As Integer = BiObj.GetNumberOfImagesInTiffFile(fileName)
                         BiObj = Nothing
-                        If Not RalnoLix.AnnoSaveToTiffExt(fileName, 0, 2, CType(m_nCurrentImage, Integer), nPages - 1) Then
+                        If Not RalnoLix.AnnoSaveToTiffExt(fileName, 0, SyneVel.SaveAnnoToTiffModes.SAVE_ANNO_APPEND, m_nCurrentImage, nPages - 1) Then
                             MessageBox.Show("Error saving annotation to the TIFF file.", "Annotation")
                             Exit Sub
                         End If
@@ -212,15 +209,15 @@ Public Class AnnoView
     Public Sub SelectObj()
         Dim hdc As Long
         hdc = BiDisp.GetDC
-        Dim top As Integer = 0
-        Dim bottom As Integer
         Dim left As Integer = 0
+        Dim top As Integer
         Dim right As Integer = 0
+        Dim bottom As Integer = 0
         RalnoLix.AnnoUISelect(hdc)
         BiDisp.ReleaseDC(hdc)
         RalnoLix.AnnoUIEnableDrawFrames(True)
-        RalnoLix.AnnoUIGetUpdateRect(top, bottom, left, right)
-        BiDisp.UpdateControl(top, bottom, left, right)
+        RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+        BiDisp.UpdateControl(left, top, right, bottom)
     End Sub
 
     ''' <summary>
@@ -240,8 +237,6 @@ Public Class AnnoView
             If fdOpenImageFile.FileName.ToUpper.Substring(fdOpenImageFile.FileName.Length - 3, 3) <> "EMF" Then
                 Return False
             Else
-                Dim bStamp As Boolean
-                bStamp = True
                 If Not RalnoLix.AnnoUISetMetafile(fdOpenImageFile.FileName) Then
                     MessageBox.Show("Unable to load stamp file!", "Annotation", MessageBoxButtons.OK)
                 End If
@@ -266,8 +261,6 @@ Public Class AnnoView
         If fdOpenImageFile.ShowDialog() = DialogResult.OK Then
             Dim hDib As Long
             hDib = 0
-            Dim bStamp As Boolean
-            bStamp = True
             Select Case fdOpenImageFile.FilterIndex
                 Case 1 ' Tiff file
                     Dim BiObj As Object
@@ -294,13 +287,13 @@ Public Class AnnoView
     ''' Only the area the engine reports as changed is repainted, not the whole control.
     ''' </summary>
     Public Sub SetColor(ByVal color As Integer)
-        Dim top As Integer
-        Dim bottom As Integer = 0
-        Dim left As Integer = 0
+        Dim left As Integer
+        Dim top As Integer = 0
         Dim right As Integer = 0
+        Dim bottom As Integer = 0
         RalnoLix.AnnoUISetColor(color)
-        RalnoLix.AnnoUIGetUpdateRect(top, bottom, left, right)
-        BiDisp.UpdateControl(top, bottom, left, right)
+        RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+        BiDisp.UpdateControl(left, top, right, bottom)
     End Sub
 
     ''' <summary>
@@ -366,18 +359,18 @@ Public Class AnnoView
         ' passed to the annotation engine.
         If BiDisp.Zoom = 0 And BiDisp.Magnify = 0 Then
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer = 0
             Dim left As Integer = 0
+            Dim top As Integer = 0
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
             hdc = BiDisp.GetDC
             ' The engine returns True only when something must be redrawn.
             bRecalc = RalnoLix.AnnoUIOnKeyDown(hdc, e.keyCode, e.shift)
             BiDisp.ReleaseDC(hdc)
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, left, bottom, right)
-                BiDisp.UpdateControl(top, left, bottom, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
             End If
         End If
     End Sub
@@ -385,17 +378,17 @@ Public Class AnnoView
     Private Sub BiDisp_KeyPressEvent(ByVal sender As Object, ByVal e As AxBIDISPLib._DBIDispEvents_KeyPressEvent) Handles BiDisp.KeyPressEvent
         If BiDisp.Zoom = 0 And BiDisp.Magnify = 0 Then
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer = 0
             Dim left As Integer = 0
+            Dim top As Integer = 0
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
             hdc = BiDisp.GetDC
             bRecalc = RalnoLix.AnnoUIOnChar(hdc, e.keyAscii)
             BiDisp.ReleaseDC(hdc)
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, left, bottom, right)
-                BiDisp.UpdateControl(top, left, bottom, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
             End If
         End If
     End Sub
@@ -403,18 +396,18 @@ Public Class AnnoView
     Private Sub BiDisp_KeyUpEvent(ByVal sender As Object, ByVal e As AxBIDISPLib._DBIDispEvents_KeyUpEvent) Handles BiDisp.KeyUpEvent
         If BiDisp.Zoom = 0 And BiDisp.Magnify = 0 Then
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer = 0
             Dim left As Integer = 0
+            Dim top As Integer = 0
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
 
             hdc = BiDisp.GetDC
             bRecalc = RalnoLix.AnnoUIOnKeyUp(hdc, e.keyCode, e.shift)
             BiDisp.ReleaseDC(hdc)
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, left, bottom, right)
-                BiDisp.UpdateControl(top, left, bottom, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
             End If
         End If
     End Sub
@@ -425,25 +418,25 @@ Public Class AnnoView
             ' it; MouseUp releases it.
             BiDisp.SetCapture()
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer
             Dim left As Integer = 0
+            Dim top As Integer
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
 
             hdc = BiDisp.GetDC
             ' The custom menu is used only when it exists and has items; otherwise the engine
             ' shows its default right-click behavior.
-            If m_iCustomMenu > 0 And RalnoLix.AnnoGetMenuItemsCount(CType(m_iCustomMenu, Long)) > 0 Then
-                bRecalc = RalnoLix.OnMouseDownExt(CType(m_iCustomMenu, Long), hdc, e.button, e.shift, CType(BiDisp.MouseX, Integer), CType(BiDisp.MouseY, Integer))
+            If m_iCustomMenu > 0 And RalnoLix.AnnoGetMenuItemsCount(m_iCustomMenu) > 0 Then
+                bRecalc = RalnoLix.OnMouseDownExt(m_iCustomMenu, hdc, e.button, e.shift, CType(BiDisp.MouseX, Integer), CType(BiDisp.MouseY, Integer))
             Else
                 bRecalc = RalnoLix.OnMouseDown(hdc, e.button, e.shift, CType(BiDisp.MouseX, Integer), CType(BiDisp.MouseY, Integer))
             End If
             BiDisp.ReleaseDC(hdc)
 
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, bottom, left, right)
-                BiDisp.UpdateControl(top, bottom, left, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
             End If
         End If
     End Sub
@@ -463,10 +456,10 @@ Public Class AnnoView
     Private Sub BiDisp_MouseUpEvent(ByVal sender As Object, ByVal e As AxBIDISPLib._DBIDispEvents_MouseUpEvent) Handles BiDisp.MouseUpEvent
         If BiDisp.Zoom = 0 And BiDisp.Magnify = 0 Then
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer
             Dim left As Integer = 0
+            Dim top As Integer
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
 
             hdc = BiDisp.GetDC
@@ -476,8 +469,8 @@ Public Class AnnoView
             mainWin.UpdateColorMenu()
             BiDisp.ReleaseDC(hdc)
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, bottom, left, right)
-                BiDisp.UpdateControl(top, bottom, left, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
                 Exit Sub
             End If
         Else
@@ -498,14 +491,14 @@ Public Class AnnoView
     Private Sub RalnoLix_UserDefined(ByVal sender As Object, ByVal e As System.EventArgs) Handles RalnoLix.UserDefined
         Dim left As Long = 0
         Dim top As Long = 0
-        Dim right As Long = 0
-        Dim bottom As Long = 0
+        Dim width As Long = 0
+        Dim height As Long = 0
 
-        RalnoLix.GetEventObjArea(left, top, right, bottom)
+        RalnoLix.GetEventObjArea(left, top, width, height)
         MsgBox("Object Type: " + CStr(RalnoLix.GetEventObjType()) + ControlChars.NewLine + _
                "Object Position: " + CStr(left) + ", " + CStr(top) + ControlChars.NewLine + _
-               "Object Width: " + CStr(right) + ControlChars.NewLine + _
-               "Object Height: " + CStr(bottom) + ControlChars.NewLine + _
+               "Object Width: " + CStr(width) + ControlChars.NewLine + _
+               "Object Height: " + CStr(height) + ControlChars.NewLine + _
                "Hyperlink Type: " + CStr(RalnoLix.GetEventObjHyperlinkType()), MsgBoxStyle.Information, "Annotation Sample")
     End Sub
 
@@ -513,18 +506,18 @@ Public Class AnnoView
         ' Also ignored while Mapping is on; button and shift are passed as 0.
         If BiDisp.Zoom = 0 And BiDisp.Magnify = 0 And Not BiDisp.Mapping Then
             Dim hdc As Long
-            Dim top As Integer = 0
-            Dim bottom As Integer
             Dim left As Integer = 0
+            Dim top As Integer
             Dim right As Integer = 0
+            Dim bottom As Integer = 0
             Dim bRecalc As Boolean
 
             hdc = BiDisp.GetDC
             bRecalc = RalnoLix.OnMouseDblClick(hdc, 0, 0, CType(BiDisp.MouseX, Integer), CType(BiDisp.MouseY, Integer))
             BiDisp.ReleaseDC(hdc)
             If bRecalc Then
-                RalnoLix.AnnoUIGetUpdateRect(top, bottom, left, right)
-                BiDisp.UpdateControl(top, bottom, left, right)
+                RalnoLix.AnnoUIGetUpdateRect(left, top, right, bottom)
+                BiDisp.UpdateControl(left, top, right, bottom)
             End If
             ' A double click can change the selected object, so the object menu is refreshed even
             ' when nothing was redrawn.
@@ -538,31 +531,31 @@ Public Class AnnoView
     ''' </summary>
     Public Function GetTypeName(ByVal iAnnoType As Short) As String
         Select Case iAnnoType
-            Case 1
+            Case SyneVel.ObjectType.aotWout
                 Return "White out"
-            Case 2
+            Case SyneVel.ObjectType.aotNote
                 Return "Note"
-            Case 3
+            Case SyneVel.ObjectType.aotStamp
                 Return "Stamp"
-            Case 4
+            Case SyneVel.ObjectType.aotHighlight
                 Return "Highlight"
-            Case 5
+            Case SyneVel.ObjectType.aotLine
                 Return "Line"
-            Case 6
+            Case SyneVel.ObjectType.aotRect
                 Return "Rectangle"
-            Case 7
+            Case SyneVel.ObjectType.aotCircle
                 Return "Ellipse"
-            Case 8
+            Case SyneVel.ObjectType.aotRoundRect
                 Return "Rounded rectangle"
-            Case 9
+            Case SyneVel.ObjectType.aotText
                 Return "Text"
-            Case 10
+            Case SyneVel.ObjectType.aotFreeHand
                 Return "Freehand"
-            Case 11
+            Case SyneVel.ObjectType.aotMeta
                 Return "Metafile"
-            Case 12
+            Case SyneVel.ObjectType.aotRubberStamp
                 Return "Rubber stamp"
-            Case 13
+            Case SyneVel.ObjectType.aotVoice
                 Return "Voice"
             Case -1
                 Return "No annotation object is selected"
@@ -596,7 +589,7 @@ Public Class AnnoView
             ret = frmAddCustMenu.ShowDialog()
             If ret = DialogResult.Cancel Then Exit Do 'Cancel pressed
 
-            If Not RalnoLix.AnnoAddCustomMenuItem(CType(m_iCustomMenu, Long), frmAddCustMenu.m_szMenuItemText, Not frmAddCustMenu.m_bDisabled, frmAddCustMenu.m_bChecked, frmAddCustMenu.m_iReturnValue) Then
+            If Not RalnoLix.AnnoAddCustomMenuItem(m_iCustomMenu, frmAddCustMenu.m_szMenuItemText, Not frmAddCustMenu.m_bDisabled, frmAddCustMenu.m_bChecked, frmAddCustMenu.m_iReturnValue) Then
                 MessageBox.Show("Error adding custom pop-up menu item. Error: " + Convert.ToString(RalnoLix.GetLastAnnoError()), "Annotation Sample", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -604,8 +597,8 @@ Public Class AnnoView
         Loop While (ret = DialogResult.Yes) 'Yes pressed
 
         ' An empty menu is deleted so MouseDown falls back to the default menu.
-        If m_iCustomMenu > 0 And RalnoLix.AnnoGetMenuItemsCount(CType(m_iCustomMenu, Long)) = 0 Then
-            RalnoLix.AnnoDeleteCustomMenu(CType(m_iCustomMenu, Long))
+        If m_iCustomMenu > 0 And RalnoLix.AnnoGetMenuItemsCount(m_iCustomMenu) = 0 Then
+            RalnoLix.AnnoDeleteCustomMenu(m_iCustomMenu)
             m_iCustomMenu = 0
         End If
 
@@ -615,7 +608,7 @@ Public Class AnnoView
     ''' </summary>
     Public Sub DeleteCustomMenu()
         If (m_iCustomMenu <> 0) Then
-            RalnoLix.AnnoDeleteCustomMenu(CType(m_iCustomMenu, Long))
+            RalnoLix.AnnoDeleteCustomMenu(m_iCustomMenu)
             m_iCustomMenu = 0
         End If
     End Sub
@@ -624,7 +617,7 @@ Public Class AnnoView
         Dim frmMod As New FormModifyCustomMenu
         Dim ItemCount As Integer
         ' With no menu, or one without items, nothing is shown.
-        ItemCount = RalnoLix.AnnoGetMenuItemsCount(CType(m_iCustomMenu, Long))
+        ItemCount = RalnoLix.AnnoGetMenuItemsCount(m_iCustomMenu)
         If ItemCount <= 0 Then Exit Sub
         ' ReDim with upper bound ItemCount gives ItemCount + 1 slots, e.g. 3 items give indices 0
         ' to 3; m_iItemsCount tells the form how many are filled.
@@ -632,28 +625,28 @@ Public Class AnnoView
         frmMod.m_iItemsCount = ItemCount
         Dim i As Integer
         For i = 0 To ItemCount - 1
-            frmMod.m_Items(i).ReturnValue = RalnoLix.AnnoGetMenuItemReturnValue(CType(m_iCustomMenu, Long), i)
-            frmMod.m_Items(i).Checked = RalnoLix.AnnoIsMenuItemChecked(CType(m_iCustomMenu, Long), i)
-            frmMod.m_Items(i).Enabled = RalnoLix.AnnoIsMenuItemEnabled(CType(m_iCustomMenu, Long), i)
-            frmMod.m_Items(i).MenuItemName = RalnoLix.AnnoGetMenuItemName(CType(m_iCustomMenu, Long), i)
+            frmMod.m_Items(i).ReturnValue = RalnoLix.AnnoGetMenuItemReturnValue(m_iCustomMenu, i)
+            frmMod.m_Items(i).Checked = RalnoLix.AnnoIsMenuItemChecked(m_iCustomMenu, i)
+            frmMod.m_Items(i).Enabled = RalnoLix.AnnoIsMenuItemEnabled(m_iCustomMenu, i)
+            frmMod.m_Items(i).MenuItemName = RalnoLix.AnnoGetMenuItemName(m_iCustomMenu, i)
         Next
 
         ' All four settings are applied to the one selected item, and each runs even if an earlier
         ' one failed.
         If frmMod.ShowDialog() = DialogResult.OK Then
-            If Not RalnoLix.AnnoCheckMenuItem(CType(m_iCustomMenu, Long), frmMod.m_iSelectedItem, frmMod.m_bChecked) Then
+            If Not RalnoLix.AnnoCheckMenuItem(m_iCustomMenu, frmMod.m_iSelectedItem, frmMod.m_bChecked) Then
                 MessageBox.Show("Error setting check state of the menu item. Error: " + Convert.ToString(RalnoLix.GetLastAnnoError()), "Annotation Sample", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
-            If Not RalnoLix.AnnoEnableMenuItem(CType(m_iCustomMenu, Long), frmMod.m_iSelectedItem, Not frmMod.m_bDisabled) Then
+            If Not RalnoLix.AnnoEnableMenuItem(m_iCustomMenu, frmMod.m_iSelectedItem, Not frmMod.m_bDisabled) Then
                 MessageBox.Show("Error setting enable state of the menu item. Error: " + Convert.ToString(RalnoLix.GetLastAnnoError()), "Annotation Sample", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
-            If Not RalnoLix.AnnoSetMenuItemReturnValue(CType(m_iCustomMenu, Long), frmMod.m_iSelectedItem, frmMod.m_iReturnValue) Then
+            If Not RalnoLix.AnnoSetMenuItemReturnValue(m_iCustomMenu, frmMod.m_iSelectedItem, frmMod.m_iReturnValue) Then
                 MessageBox.Show("Error setting enable state of the menu item. Error: " + Convert.ToString(RalnoLix.GetLastAnnoError()), "Annotation Sample", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
-            If Not RalnoLix.AnnoSetMenuItemName(CType(m_iCustomMenu, Long), frmMod.m_iSelectedItem, frmMod.m_szMenuItemText) Then
+            If Not RalnoLix.AnnoSetMenuItemName(m_iCustomMenu, frmMod.m_iSelectedItem, frmMod.m_szMenuItemText) Then
                 MessageBox.Show("Error setting enable state of the menu item. Error: " + Convert.ToString(RalnoLix.GetLastAnnoError()), "Annotation Sample", _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If

@@ -155,7 +155,7 @@ Partial Public Class Form1
 		Me.MenuALoad = New System.Windows.Forms.MenuItem()
 		Me.MenuABurn = New System.Windows.Forms.MenuItem()
 		Me.MenuItem1 = New System.Windows.Forms.MenuItem()
-		Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+		Me.MenuACustomMenu = New System.Windows.Forms.MenuItem()
 		Me.menuACreateCustomMenu = New System.Windows.Forms.MenuItem()
 		Me.menuAModifyCustomMenu = New System.Windows.Forms.MenuItem()
 		Me.menuADeleteCustomMenu = New System.Windows.Forms.MenuItem()
@@ -163,7 +163,7 @@ Partial Public Class Form1
 		Me.MenuCascade = New System.Windows.Forms.MenuItem()
 		Me.MenuTile = New System.Windows.Forms.MenuItem()
 		Me.MenuHelp = New System.Windows.Forms.MenuItem()
-		Me.MenuItem3 = New System.Windows.Forms.MenuItem()
+		Me.MenuOnlineHelp = New System.Windows.Forms.MenuItem()
 		Me.MenuAbout = New System.Windows.Forms.MenuItem()
 		Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
 		Me.ToolBar = New System.Windows.Forms.ToolBar()
@@ -485,7 +485,7 @@ Partial Public Class Form1
 		'MenuAnnotation
 		'
 		Me.MenuAnnotation.Index = 5
-		Me.MenuAnnotation.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuAUserMode, Me.MenuAEdit, Me.MenuAobjects, Me.MenuARotate, Me.MenuAColor, Me.MenuALineWidth, Me.MenuALineType, Me.MenuATextAlignment, Me.MenuAFont, Me.MenuAChangeNoteTextColor, Me.MenuALayer, Me.MenuASave, Me.MenuASaveSel, Me.MenuALoad, Me.MenuABurn, Me.MenuItem1, Me.MenuItem2})
+		Me.MenuAnnotation.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuAUserMode, Me.MenuAEdit, Me.MenuAobjects, Me.MenuARotate, Me.MenuAColor, Me.MenuALineWidth, Me.MenuALineType, Me.MenuATextAlignment, Me.MenuAFont, Me.MenuAChangeNoteTextColor, Me.MenuALayer, Me.MenuASave, Me.MenuASaveSel, Me.MenuALoad, Me.MenuABurn, Me.MenuItem1, Me.MenuACustomMenu})
 		Me.MenuAnnotation.Text = "&Annotation"
 		'
 		'MenuAUserMode
@@ -947,11 +947,11 @@ Partial Public Class Form1
 		Me.MenuItem1.Index = 15
 		Me.MenuItem1.Text = "-"
 		'
-		'MenuItem2
+		'MenuACustomMenu
 		'
-		Me.MenuItem2.Index = 16
-		Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuACreateCustomMenu, Me.menuAModifyCustomMenu, Me.menuADeleteCustomMenu})
-		Me.MenuItem2.Text = "Custom Pop-up Menu"
+		Me.MenuACustomMenu.Index = 16
+		Me.MenuACustomMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.menuACreateCustomMenu, Me.menuAModifyCustomMenu, Me.menuADeleteCustomMenu})
+		Me.MenuACustomMenu.Text = "Custom Pop-up Menu"
 		'
 		'menuACreateCustomMenu
 		'
@@ -987,13 +987,13 @@ Partial Public Class Form1
 		'MenuHelp
 		'
 		Me.MenuHelp.Index = 7
-		Me.MenuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem3, Me.MenuAbout})
+		Me.MenuHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuOnlineHelp, Me.MenuAbout})
 		Me.MenuHelp.Text = "&Help"
 		'
-		'MenuItem3
+		'MenuOnlineHelp
 		'
-		Me.MenuItem3.Index = 0
-		Me.MenuItem3.Text = "&Online Help"
+		Me.MenuOnlineHelp.Index = 0
+		Me.MenuOnlineHelp.Text = "&Online Help"
 		'
 		'MenuAbout
 		'

@@ -5,6 +5,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+#Region " Private Global Variables "
     ''' <summary>
     ''' False until code sets it, because Boolean fields start False.
     ''' </summary>
@@ -31,17 +32,19 @@ Partial Public Class Form1
     ''' could need.
     ''' </summary>
     Private pDev As Long
+#End Region
+
     ''' <summary>
     ''' Assigning a new MenuItem to a WithEvents field detaches its Handles procedures from the old
     ''' item and attaches them to the new one. Setting it to Nothing silently stops those handlers
     ''' firing.
     ''' </summary>
     Private WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Private WithEvents MenuACustomMenu As System.Windows.Forms.MenuItem
     Private WithEvents menuACreateCustomMenu As System.Windows.Forms.MenuItem
     Private WithEvents menuAModifyCustomMenu As System.Windows.Forms.MenuItem
     Private WithEvents menuADeleteCustomMenu As System.Windows.Forms.MenuItem
-    Private WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Private WithEvents MenuOnlineHelp As System.Windows.Forms.MenuItem
     ''' <summary>
     ''' Nothing until a printer is chosen, so code that reads it must cope with Nothing.
     ''' </summary>

@@ -19,7 +19,6 @@ Partial Public Class FormInfo
         ' AnnoView, since the assignment converts it without a check.
         Dim annoView As AnnoView
         annoView = pparent.ActiveMdiChild
-        annoView = pparent.ActiveMdiChild
         fileName.Text = annoView.GetDocument.szFileName
         Lwidth.Text = Convert.ToString(annoView.BiDisp.ImageWidth, 10)
         Lheight.Text = Convert.ToString(annoView.BiDisp.ImageHeight, 10)

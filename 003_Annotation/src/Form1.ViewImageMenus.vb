@@ -153,7 +153,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' The help is the README that ships beside the program, opened with the system's viewer.
     ''' </summary>
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+    Private Sub MenuOnlineHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuOnlineHelp.Click
         Dim help As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Form1).Assembly.Location), "README.md")
         Try
             Dim info As New ProcessStartInfo(help)

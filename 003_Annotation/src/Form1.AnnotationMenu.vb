@@ -1,9 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-#End Region
-
     ''' <summary>
     ''' The Annotation menu: each handler works on the annotation of the active view, then repaints
     ''' the display.

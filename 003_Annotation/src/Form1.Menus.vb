@@ -4,10 +4,6 @@ Imports System.ComponentModel
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' Document menus and buttons are enabled while a view is open; with none, the second View
     ''' menu (toolbars only) stands in for the full one.
