@@ -110,7 +110,7 @@ namespace Annotation
 
                     if (m_hVPDF != 0)
                     {
-                        m_hDib = CurrentView.BiPDF.vpdf_LoadPageIntoDIB(m_hVPDF, 0, this.mainWin.VPdfDpiX, this.mainWin.VPdfDpiY, this.mainWin.VPdfDrawAnnotations ? (int)vpdfRenderType.VPDFRENDER_ANNOTATIONS : 0);
+                        m_hDib = CurrentView.BiPDF.vpdf_LoadPageIntoDIB(m_hVPDF, 0, this.mainWin.VPdfDpiX, this.mainWin.VPdfDpiY, this.mainWin.VPdfDrawAnnotations ? (int)vpdfRenderType.VPDFRENDER_ANNOTATIONS : (int)vpdfRenderType.VPDFRENDER_NORMAL);
                         if (m_hDib != 0)
                         {
                             // The page count is only set when page 0 renders; otherwise it falls
