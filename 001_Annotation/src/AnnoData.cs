@@ -494,11 +494,11 @@ namespace Annotation
         [DllImport(RalnoLixDll, EntryPoint="AnnoUISetImage")]
         private static extern bool AnnoUISetImage(IntPtr pAnno, IntPtr hBmp);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUISetRubberStamp")]
-        private static extern bool AnnoUISetRubberStamp(IntPtr PAnno, byte bRubberStampType);
+        private static extern bool AnnoUISetRubberStamp(IntPtr pAnno, byte bRubberStampType);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUIGetOpaque")]
         private static extern Int32 AnnoUIGetOpaque(IntPtr pAnno);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUISetOpaque")]
-        private static extern bool AnnoUISetOpaque(IntPtr rpAnno, bool bNewOpaque);
+        private static extern bool AnnoUISetOpaque(IntPtr pAnno, bool bNewOpaque);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUISelect")]
         private static extern void AnnoUISelect(IntPtr pAnno, IntPtr hDC);
         
@@ -516,13 +516,13 @@ namespace Annotation
         [DllImport(RalnoLixDll, EntryPoint = "AnnoUISetRGBColorComponents")]
         private static extern void AnnoUISetRGBColorComponents(IntPtr pAnno, byte red, byte green, byte blue);
         [DllImport(RalnoLixDll, EntryPoint = "AnnoObjSetCheckboxMarkColor")]
-        private static extern void AnnoObjSetCheckboxMarkColor(IntPtr pAnno, uint BackgroundColor);
+        private static extern void AnnoObjSetCheckboxMarkColor(IntPtr pAnno, uint markColor);
         [DllImport(RalnoLixDll, EntryPoint="AnnoObjSetTextboxTextColor")]
-        private static extern void AnnoObjSetTextboxTextColor(IntPtr pAnno, uint BackgroundColor);
+        private static extern void AnnoObjSetTextboxTextColor(IntPtr pAnno, uint textColor);
         [DllImport(RalnoLixDll, EntryPoint="AnnoObjSetMultilineTextboxTextColor")]
-        private static extern void AnnoObjSetMultilineTextboxTextColor(IntPtr pAnno, uint BackgroundColor);
+        private static extern void AnnoObjSetMultilineTextboxTextColor(IntPtr pAnno, uint textColor);
         [DllImport(RalnoLixDll, EntryPoint="AnnoObjSetDateTimeTextColor")]
-        private static extern void AnnoObjSetDateTimeTextColor(IntPtr pAnno, uint BackgroundColor);
+        private static extern void AnnoObjSetDateTimeTextColor(IntPtr pAnno, uint textColor);
         [DllImport(RalnoLixDll, EntryPoint = "AnnoUIGetColor")]
         private static extern Int32 AnnoUIGetColor(IntPtr pAnno);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUIRotate90")]
@@ -584,9 +584,9 @@ namespace Annotation
         [DllImport(RalnoLixDll, EntryPoint="AnnoGetCurrentLayer")]
         private static extern int AnnoGetCurrentLayer(IntPtr pAnno);
         [DllImport(RalnoLixDll, EntryPoint="AnnoGetLayers")]
-        private static extern ushort AnnoGetLayers(IntPtr PAnno, [In, Out] ushort[] lpLayers, ushort wMaxLayer);
+        private static extern ushort AnnoGetLayers(IntPtr pAnno, [In, Out] ushort[] lpLayers, ushort wMaxLayer);
         [DllImport(RalnoLixDll, EntryPoint="AnnoSetLayers")]
-        private static extern bool AnnoSetLayers(IntPtr PAnno, [In, Out] ushort[] lpLayers, ushort wNumOfLayers);
+        private static extern bool AnnoSetLayers(IntPtr pAnno, [In, Out] ushort[] lpLayers, ushort wNumOfLayers);
         [DllImport(RalnoLixDll, EntryPoint="AnnoSelectLayer")]
         private static extern void AnnoSelectLayer(IntPtr pAnno, Int32 lLayer);
         [DllImport(RalnoLixDll, EntryPoint="AnnoUISetShapeType")]
@@ -1335,10 +1335,10 @@ namespace Annotation
         }
         public static uint GetMenuItemReturnValue(IntPtr menu, uint i)
         {
-            uint j = 0;
+            uint returnValue = 0;
             // If the native call fails, the return value stays 0.
-            AnnoGetMenuItemReturnValue(menu, i, ref j);
-            return j;
+            AnnoGetMenuItemReturnValue(menu, i, ref returnValue);
+            return returnValue;
         }
         public static bool SetMenuItemReturnValue(IntPtr menu, uint i, uint returnValue)
         {
@@ -1347,11 +1347,11 @@ namespace Annotation
         }
         public static bool IsMenuItemChecked(IntPtr menu, uint i)
         {
-            bool b = false;
+            bool isChecked = false;
             // If the native call fails, this reports false.
-            AnnoIsMenuItemChecked(menu, i, ref b);
+            AnnoIsMenuItemChecked(menu, i, ref isChecked);
 
-            return b;
+            return isChecked;
         }
         public static bool CheckMenuItem(IntPtr menu, uint i, bool chked)
         {
@@ -1360,12 +1360,12 @@ namespace Annotation
         }
         public static string GetMenuItemName(IntPtr menu, uint i)
         {
-            uint j = 0;
-            // The first call passes an empty buffer only to learn the required length in j. The
+            uint size = 0;
+            // The first call passes an empty buffer only to learn the required length in size. The
             // second call fills a buffer of that size.
-            AnnoGetMenuItemName(menu, i, new StringBuilder(0), ref j);
-            StringBuilder text = new StringBuilder((int)j);
-            AnnoGetMenuItemName(menu, i, text, ref j);
+            AnnoGetMenuItemName(menu, i, new StringBuilder(0), ref size);
+            StringBuilder text = new StringBuilder((int)size);
+            AnnoGetMenuItemName(menu, i, text, ref size);
             return text.ToString();
         }
         public static bool SetMenuItemName(IntPtr menu, uint i, string name)
@@ -1375,11 +1375,11 @@ namespace Annotation
         }
         public static bool IsMenuItemEnabled(IntPtr menu, uint i)
         {
-            bool b = true;
-            // If the native call fails, this reports true, because b starts as true.
-            AnnoIsMenuItemEnabled(menu, i, ref b);
+            bool isEnabled = true;
+            // If the native call fails, this reports true, because isEnabled starts as true.
+            AnnoIsMenuItemEnabled(menu, i, ref isEnabled);
 
-            return b;
+            return isEnabled;
         }
         public static bool EnableMenuItem(IntPtr menu, uint i, bool enabled)
         {
