@@ -19,7 +19,9 @@ Partial Public Class FormAddCustomMenu
         m_szMenuItemText = textName.Text
         m_bDisabled = checkDisabled.Checked
         m_bChecked = checkChecked.Checked
-        m_iReturnValue = CType(numReturnValue.Value, Integer)
+        ' Under Mono, Value can miss a number typed just after the box took the last one, so the number
+        ' is read from the text the box shows; Value stands only when that text is no whole number.
+        If Not Integer.TryParse(numReturnValue.Text, m_iReturnValue) Then m_iReturnValue = CType(numReturnValue.Value, Integer)
         textName.Text = ""
     End Sub
 

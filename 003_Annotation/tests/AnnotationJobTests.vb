@@ -286,12 +286,18 @@ Public Class AnnotationJobTests
         WhenShown("FormAddCustomMenu", Sub(box)
                                            Dim dlg As FormAddCustomMenu = box
                                            dlg.textName.Text = "Approve"
-                                           dlg.numReturnValue.Value = 7
-                                           dlg.buttonOK.PerformClick()
+                                           dlg.numReturnValue.Text = "7"
+                                           WhenShown("FormAddCustomMenu", Sub(again)
+                                                                              dlg.textName.Text = "Hold"
+                                                                              dlg.numReturnValue.Text = "3"
+                                                                              dlg.buttonOK.PerformClick()
+                                                                          End Sub, DialogResult.None)
+                                           dlg.buttonNext.PerformClick()
                                        End Sub, DialogResult.None)
         Dim customMenu As MenuItem = mainWin.MenuAnnotation.MenuItems(16)
         customMenu.MenuItems(0).PerformClick()
-        Assert.Equal(1, view.RalnoLix.AnnoGetMenuItemsCount(view.m_iCustomMenu))
+        Assert.Equal(2, view.RalnoLix.AnnoGetMenuItemsCount(view.m_iCustomMenu))
+        Assert.Equal(3, view.RalnoLix.AnnoGetMenuItemReturnValue(view.m_iCustomMenu, 1))
         Dim caption As String = Nothing
         Dim items As New List(Of String)
         Dim chooser As New Threading.Timer(Sub(state)
@@ -309,7 +315,7 @@ Public Class AnnotationJobTests
                                            End Sub, Nothing, 300, Threading.Timeout.Infinite)
         Mouse(view, "MouseDown", MouseButtons.Right, 130, 100)
         chooser.Dispose()
-        Assert.Equal(New String() {"Approve"}, items.ToArray())
+        Assert.Equal(New String() {"Approve", "Hold"}, items.ToArray())
         Assert.Equal("Annotation Sample", caption)
         WhenShown("FormModifyCustomMenu", Sub(box)
                                               Dim dlg As FormModifyCustomMenu = box
